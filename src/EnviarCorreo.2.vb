@@ -108,7 +108,7 @@ Partial Public Class EnviarCorreo
                     End If
                     ' This notice appears after every completed send loop. The shown code does not
                     ' check whether the send succeeded.
-                    _waitForm = New Utilidades.frmEspera(StringTable.ReadString(1697))
+                    _waitForm = New frmEnviar(StringTable.ReadString(1697))
                     _waitForm.Espera_Retardo()
                     _waitForm.Show()
                 End If
@@ -164,7 +164,7 @@ Partial Public Class EnviarCorreo
                         Catch ex As Exception
                         End Try
                     End If
-                    _waitForm = New Utilidades.frmEspera(StringTable.ReadString(1697))
+                    _waitForm = New frmEnviar(StringTable.ReadString(1697))
                     _waitForm.Espera_Retardo()
                     _waitForm.Show()
                 End If
@@ -220,7 +220,7 @@ Partial Public Class EnviarCorreo
                         Catch ex As Exception
                         End Try
                     End If
-                    _waitForm = New Utilidades.frmEspera(StringTable.ReadString(1697))
+                    _waitForm = New frmEnviar(StringTable.ReadString(1697))
                     _waitForm.Espera_Retardo()
                     _waitForm.Show()
                 End If

@@ -60,7 +60,7 @@ Partial Public Class EnviarCorreo
                     End If
                     ' This form is shown after the thread has already finished, on every path that
                     ' reaches this line.
-                    _waitForm = New Utilidades.frmEspera("Enviando mail...")
+                    _waitForm = New frmEnviar("Enviando mail...")
                     _waitForm.Espera_Retardo()
                     _waitForm.Show()
                 Else
@@ -120,7 +120,7 @@ Partial Public Class EnviarCorreo
 
                         End Try
                     End If
-                    _waitForm = New Utilidades.frmEspera("Enviando mail...")
+                    _waitForm = New frmEnviar("Enviando mail...")
                     _waitForm.Espera_Retardo()
                     _waitForm.Show()
                 Else
@@ -289,7 +289,7 @@ Partial Public Class EnviarCorreo
         Loop While vivo
         ' The wait form is shown only after a send that did not abort.
         If enviado = True Then
-            _waitForm = New Utilidades.frmEspera("Enviando mail...")
+            _waitForm = New frmEnviar("Enviando mail...")
             _waitForm.Espera_Retardo()
             _waitForm.Show()
         Else

@@ -251,7 +251,7 @@ Partial Public Class EnviarCorreo
             Loop While hiloActivo
 
             'Creamos la ventana de espera
-            _waitForm = New Utilidades.frmEspera(Support.StringTable.ReadString(1697))
+            _waitForm = New frmEnviar(Support.StringTable.ReadString(1697))
             _waitForm.Espera_Retardo()
             _waitForm.Show()
 

@@ -35,7 +35,7 @@ Partial Public Class EnviarCorreo
     ''' </summary>
     Private Sub ToggleWaitForm(ByVal abrir As Boolean)
         If abrir Then
-            _waitForm = New Utilidades.frmEspera(StringTable.ReadString(77904))
+            _waitForm = New frmEnviar(StringTable.ReadString(77904))
             _waitForm.Show()
         Else
             _waitForm.Cerrar()
@@ -73,6 +73,20 @@ Partial Public Class EnviarCorreo
               StringTable.ReadString(81891) & _senderName &
               StringTable.ReadString(80853) & GetSignature() &
               StringTable.ReadString(7752) & StringTable.ReadString(7779) & StringTable.ReadString(7794)
+        Return cad
+    End Function
+    ''' <summary>
+    ''' Body of the incident or query notice: its number, date and time, employee, client and
+    ''' addresses, then the text, ending like the other builders with the signature.
+    ''' </summary>
+    Private Function CuerpoMensajeIncidencia(ByVal pregunta As String, ByVal fechaIncidencia As Date, ByVal horaIncidencia As Date, ByVal empleadoIncidencia As String, ByVal idIncidencia As String, ByVal esIncidencia As Boolean, ByVal nomCliente As String, ByVal emailCliente1 As String, ByVal emailCliente2 As String) As String
+        Dim cad As String = ""
+        cad = "<h3>" & If(esIncidencia, "Incidencia ", "Consulta ") & idIncidencia & "</h3>" &
+              "<p>Fecha: " & fechaIncidencia.ToShortDateString & " " & horaIncidencia.ToShortTimeString & "<br>" &
+              "Empleado: " & empleadoIncidencia & "<br>" &
+              "Cliente: " & nomCliente & " (" & emailCliente1 & If(emailCliente2 = "", "", ", " & emailCliente2) & ")</p>" &
+              "<p>" & pregunta & "</p>" &
+              GetSignature() & StringTable.ReadString(7752) & StringTable.ReadString(7779) & StringTable.ReadString(7794)
         Return cad
     End Function
     Private Function BuildRequestPayload(ByVal id As Long, ByVal codigo As String, ByVal nombre As String) As String

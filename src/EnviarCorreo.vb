@@ -4,7 +4,7 @@ Imports Utilidades.Utilidades1
 
 
 Partial Public Class EnviarCorreo
-    Private _waitForm As Utilidades.frmEspera
+    Private _waitForm As frmEnviar
     Private _connection As ConexionBD.ConexionBD
 
     Public nomArchivo As String = ""

@@ -51,6 +51,42 @@ Public Class frmConfigEmail
         CargarDatosCorreo()
     End Sub
 
+    ''' <summary>
+    ''' Fills the boxes with the stored mail account, read as EnviarCorreo.LoadSettings reads it:
+    ''' the first query gives the user and the password, the second the server.
+    ''' </summary>
+    Private Sub CargarDatosCorreo()
+        Dim cond_loc As String = ""
+        If bd.idCliente > Support.ConfigValues.GetFlag(32) Then
+            cond_loc &= Support.StringTable.GetText(688) & bd.idCliente
+            If bd.tienda > Support.ConfigValues.GetFlag(36) Then cond_loc &= Support.StringTable.GetText(723) & bd.tienda
+        End If
+        Dim tr = bd.ConsultaBD_DataTableReader(Support.StringTable.GetText(550) & cond_loc)
+        If tr.Read = True Then
+            txtUsuario.Text = IIf(IsDBNull(tr.Item(Support.StringTable.GetText(752))), "", tr.Item(Support.StringTable.GetText(752)))
+            txtContraseña.Text = IIf(IsDBNull(tr.Item(Support.StringTable.GetText(763))), "", tr.Item(Support.StringTable.GetText(763)))
+        End If
+        tr.Close()
+        tr = bd.ConsultaBD_DataTableReader(Support.StringTable.GetText(774) & cond_loc)
+        If tr.Read = True Then txtServidor.Text = IIf(IsDBNull(tr.Item(Support.StringTable.GetText(752))), "", tr.Item(Support.StringTable.GetText(752)))
+        tr.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The server box is hidden (optPrivado): with no stored server, the one that the
+    ''' constructor chose for this connection goes in it, since saving needs one.
+    ''' </summary>
+    Private Sub frmConfigEmail_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If txtServidor.Text.Length = 0 Then txtServidor.Text = mServidor
+    End Sub
+
+    ''' <summary>
+    ''' A new account gets a confirmation message, so typing one shows the warnings panel.
+    ''' </summary>
+    Private Sub txtUsuario_TextChanged(sender As Object, e As EventArgs) Handles txtUsuario.TextChanged
+        frAdvertencias.Visible = True
+    End Sub
+
     Private Sub GuardarInfoEmail()
         If (ut.ObtenerTipoLic() = 3) Then
             Me.Visible = False

@@ -1,4 +1,15 @@
 Public Class frmEnviar
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>The wait window with its label showing texto.</summary>
+    Public Sub New(texto As String)
+        Me.New()
+        Label1.Text = texto
+    End Sub
+
     '-----------------------------------------------------------------------------------------------------
     Public Sub Espera_Retardo()
         tmrRetardo.Enabled = True 'Para el bucle de Button_Click (el del envío)

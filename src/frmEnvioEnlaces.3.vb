@@ -179,7 +179,7 @@ Partial Public Class frmEnvioEnlaces
             ' Any change to txtEmail sets this flag, including a value assigned in code. Once it
             ' is set, the greeting uses the email address instead of the name.
             If _isFeatureTwoEnabled Then nombreEnvio = Me.txtEmail.Text
-            envioMail.EnviarMensajeAsistencia(Me.txtEmail.Text, "Hola  " & nombreEnvio, Me.txtPregunta.Text, txtRespuesta.Text, _textoAuxiliar3, tblEmpleados.codEmple)
+            envioMail.EnviarMensajeAsistencia(Me.txtEmail.Text, "Hola  " & nombreEnvio, Me.txtPregunta.Text, txtRespuesta.Text, _textoAuxiliar3)
 
             ' History is written only when a customer id was found.
             If lblNomCliente.Tag > 0 Then

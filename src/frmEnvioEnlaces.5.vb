@@ -52,4 +52,8 @@ Partial Public Class frmEnvioEnlaces
 
     End Class
 
+    ''' <summary>The link that a tree node carries (CreateTreeNode).</summary>
+    Public Class Enlaces
+    End Class
+
 End Class

@@ -65,6 +65,14 @@ Public Class frmOpciones
         coneccionAlternativa()
     End Sub
 
+    ''' <summary>
+    ''' Points pBD at the principal database named in ConfolderPrincipal, unless that is "NO":
+    ''' the connection already is the principal one.
+    ''' </summary>
+    Private Sub coneccionAlternativa()
+        If ConfolderPrincipal <> "NO" Then pBD = pBD.OtraBase(ConfolderPrincipal)
+    End Sub
+
     Private Sub frmOpc_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.BackColor = pColorear.ObtenerColor_Barras
         txtAyuda.BackColor = pColorear.ObtenerColor_Foco

@@ -290,6 +290,38 @@ Namespace Global.Support
 
             Return ERROR_Email_PDF
         End Function
+
+        ''' <summary>
+        ''' Thread entry point: sends the message that the constructor holds. When SendHtmlEmail
+        ''' answers False the thread ends aborted, which is how StartAndWait learns of a failure.
+        ''' </summary>
+        Friend Sub EnviarCorreo()
+            If Not SendHtmlEmail() Then Threading.Thread.CurrentThread.Abort()
+        End Sub
+
+        Friend Sub EnviarCorreoConAviso()
+            EnviarCorreo()
+        End Sub
+
+        Friend Sub enviarCorreoPedidoAviso()
+            EnviarCorreo()
+        End Sub
+
+        Friend Sub enviarCorreoReseteoClave()
+            EnviarCorreo()
+        End Sub
+
+        Friend Sub enviarCorreoSoporte()
+            EnviarCorreo()
+        End Sub
+
+        Friend Sub enviarCorreoEnlace()
+            EnviarCorreo()
+        End Sub
+
+        Friend Sub CrearYEnviarCorreo()
+            EnviarCorreo()
+        End Sub
     End Class
 
 End Namespace
