@@ -11,6 +11,7 @@ Friend NotInheritable Class Ventanas
     Public ReadOnly Abiertas As New List(Of String)
     Private ReadOnly acciones As New Dictionary(Of String, Action(Of Form))
     Private ReadOnly previas As List(Of Form)
+    Private ReadOnly propias As New List(Of Form)
     Private ReadOnly vistas As New HashSet(Of Form)
     Private ReadOnly reloj As New Timer With {.Interval = 150}
 
@@ -20,6 +21,13 @@ Friend NotInheritable Class Ventanas
         reloj.Start()
     End Sub
 
+    ''' <summary>Shows the test's own window: it is neither recorded nor closed until the end.</summary>
+    Public Function Abrir(Of T As Form)(ventana As T) As T
+        propias.Add(ventana)
+        ventana.Show()
+        Return ventana
+    End Function
+
     ''' <summary>What to do with a window of this type instead of closing it.</summary>
     Public Function Con(tipo As String, accion As Action(Of Form)) As Ventanas
         acciones(tipo) = accion
@@ -27,7 +35,7 @@ Friend NotInheritable Class Ventanas
     End Function
 
     Private Function Nuevas() As List(Of Form)
-        Return Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso Not previas.Contains(f)).ToList()
+        Return Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso Not previas.Contains(f) AndAlso Not propias.Contains(f)).ToList()
     End Function
 
     Private Sub Mirar(sender As Object, e As EventArgs)
@@ -47,10 +55,18 @@ Friend NotInheritable Class Ventanas
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        reloj.Stop()
+        RemoveHandler reloj.Tick, AddressOf Mirar
         reloj.Dispose()
         For Each f In Application.OpenForms.Cast(Of Form).Where(Function(v) Not previas.Contains(v)).ToList()
             f.Close()
         Next
+        ' Lets the closes still on their way from the display arrive here, not in the next
+        ' test's modal loop.
+        Dim fin = Date.Now.AddMilliseconds(300)
+        Do While Date.Now < fin
+            Application.DoEvents()
+        Loop
     End Sub
 
     ''' <summary>A control of the form, found by its name.</summary>
