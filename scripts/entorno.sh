@@ -6,7 +6,7 @@
 # (the default one), oficial and PRINCIPAL (the two that frmOpciones switches between).
 set -e
 cd "$(dirname "$0")/.."
-export DISPLAY=:99 MONO_IOMAP=all
+export DISPLAY=:99
 datos=${ENVIOEMAIL_DATOS:-/tmp/envioemail-mariadb}
 sql() { mariadb -S "$datos/sock" "$@"; }
 
