@@ -22,11 +22,12 @@ Public Class OpcionesTests
         ' A connection to the BaseOficinal database works on BaseSolnora; one to BaseSolnora stays.
         Dim oficial = Base.En("oficial")
         Dim principal = Base.En("PRINCIPAL")
+        Dim enOficial = Base.Contar(oficial, "SELECT COUNT(*) FROM EmailPagoSolnora")
         Using v As New Ventanas()
             Pulsar(v.Abrir(New frmOpciones(oficial, ut)), "Button2")
             Assert.True(MuestraPago(v.Abrir(New frmOpciones(principal, ut, True))))
             Assert.True(MuestraPago(v.Abrir(New frmOpciones(oficial, ut))))
-            Assert.Equal(0, Base.Contar(oficial, "SELECT COUNT(*) FROM EmailPagoSolnora"))
+            Assert.Equal(enOficial, Base.Contar(oficial, "SELECT COUNT(*) FROM EmailPagoSolnora"))
             Pulsar(v.Abrir(New frmOpciones(principal, ut)), "Button3")
             Assert.False(MuestraPago(v.Abrir(New frmOpciones(oficial, ut))))
             Assert.Equal(0, Base.Contar(principal, "SELECT COUNT(*) FROM EmailPagoSolnora"))

@@ -1,14 +1,22 @@
 Namespace Global.Support
 
     ''' <summary>
-    ''' The send-state classes: each is built from the previous state, carries its Message and
-    ''' sends it on the send thread.
+    ''' The send states: each is built from the previous state, carries its Message and sends it
+    ''' on the send thread.
     ''' </summary>
-    Friend Class ConnectState
+    Friend MustInherit Class EstadoEnvio
         Friend Message As MailSender
 
-        Friend Sub New(anterior As ConnectState)
+        Protected Sub New(anterior As EstadoEnvio)
             If anterior IsNot Nothing Then Message = anterior.Message
+        End Sub
+    End Class
+
+    Friend Class ConnectState
+        Inherits EstadoEnvio
+
+        Friend Sub New(anterior As ConnectState)
+            MyBase.New(anterior)
         End Sub
 
         Friend Sub SendSale()
@@ -17,10 +25,10 @@ Namespace Global.Support
     End Class
 
     Friend Class SendState
-        Friend Message As MailSender
+        Inherits EstadoEnvio
 
         Friend Sub New(anterior As SendState)
-            If anterior IsNot Nothing Then Message = anterior.Message
+            MyBase.New(anterior)
         End Sub
 
         Friend Sub SendTicket()
@@ -29,10 +37,10 @@ Namespace Global.Support
     End Class
 
     Friend Class ReceiveState
-        Friend Message As MailSender
+        Inherits EstadoEnvio
 
         Friend Sub New(anterior As ReceiveState)
-            If anterior IsNot Nothing Then Message = anterior.Message
+            MyBase.New(anterior)
         End Sub
 
         Friend Sub SendRegistration()
