@@ -149,7 +149,7 @@ Public Class EnvioEmpresaSendGrid
             SMTP.Send(mensaje) 'Enviamos el correo
 
             ' These calls run only after a successful send. They release the file handles
-            ' opened for the attachments.
+            ' opened for the attachments; the Finally block does so on every path, with the client.
             mensaje.Attachments.Dispose() 'Liberamos los recursos de los adjuntos
             mensaje.Dispose() 'Liberamos los recursos del MailMessage
 
@@ -158,6 +158,9 @@ Public Class EnvioEmpresaSendGrid
             ' detail reaches the caller.
             Return ConfigValues.GetFlag(3068)
 
+        Finally
+            mensaje.Dispose()
+            SMTP.Dispose()
         End Try
 
         Return ERROR_Email_PDF
@@ -255,6 +258,9 @@ Public Class EnvioEmpresaSendGrid
             ' the user presses is not used.
             Dim result As MsgBoxResult = MsgBox(StringTable.ReadString(139353), CType(ConfigValues.GetFlag(3104), MsgBoxStyle), StringTable.ReadString(139342))
             Return ConfigValues.GetFlag(3108)
+        Finally
+            mensaje.Dispose()
+            SMTP.Dispose()
         End Try
 
         Return ERROR_Email_PDF

@@ -48,6 +48,8 @@ Partial Public Class frmEnvioEnlaces
             lblNomCliente.Text = "Sin datos, el email se obtendra del enlace clave"
             lblNomCliente.Tag = 0
         End If
+        ' Filling txtEmail here is no change of address by the user.
+        _isFeatureTwoEnabled = Support.ConfigValues.GetFlag(7772) <> 0
 
     End Sub
     Private Sub OnPanelObjectSelected(sender As Object, e As Object)
@@ -176,7 +178,7 @@ Partial Public Class frmEnvioEnlaces
             ' The label reads "Perfil cliente: <name> ...", so the third space-separated word is
             ' the first word of the customer's name. For the "Sin datos, ..." label it is "el".
             Dim nombreEnvio As String = Split(lblNomCliente.Text, " ")(2)
-            ' Any change to txtEmail sets this flag, including a value assigned in code. Once it
+            ' A change to txtEmail after the customer's email was loaded sets this flag. Once it
             ' is set, the greeting uses the email address instead of the name.
             If _isFeatureTwoEnabled Then nombreEnvio = Me.txtEmail.Text
             envioMail.EnviarMensajeAsistencia(Me.txtEmail.Text, "Hola  " & nombreEnvio, Me.txtPregunta.Text, txtRespuesta.Text, _textoAuxiliar3)

@@ -96,6 +96,7 @@ Partial Public Class frmEnvioEnlaces
                 GetNextSequenceId = datos(Constantes.MAXIMO_ID_PREGUNTA) + 1
             End If
         End If
+        datos.Close()
     End Function
 
     Private Sub OnSearchKeyPress(sender As Object, e As KeyPressEventArgs) Handles txtBuscaRespuesta.KeyPress
@@ -155,6 +156,7 @@ Partial Public Class frmEnvioEnlaces
             End With
             idHijo = idHijo + 1
         Loop
+        datos.Close()
 
         ' Shows the "not found" message when the row count equals SIN_RESULTADO.
         If gridPreguntas.Rows.Count = Constantes.SIN_RESULTADO Then
@@ -214,6 +216,7 @@ Partial Public Class frmEnvioEnlaces
             End With
             idHijo = idHijo + 1
         Loop
+        datos.Close()
     End Sub
 
     Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles btnEnlazar.Click

@@ -153,7 +153,7 @@ Public Class frmOpciones
     Private Sub cmdCuenta_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim frm As New frmConfigEmail(pBD, pUT, True)
         Dim rFrm As DialogResult = frm.ShowDialog
-
+        frm.Dispose()
     End Sub
 
     Private Sub cmdOpcEmail_Click(sender As Object, e As EventArgs) Handles cmdOpcEmail.Click

@@ -169,7 +169,7 @@ Namespace Global.Support
                 SMTP.Send(mensaje) 'Enviamos el correo
 
                 ' These calls run only after a successful send. They release the attachment file
-                ' handles.
+                ' handles; the Finally block releases them, the message and the client on every path.
                 mensaje.Attachments.Dispose() 'Liberamos los recursos de los adjuntos
                 mensaje.Dispose() 'Liberamos los recursos del MailMessage
 
@@ -178,6 +178,9 @@ Namespace Global.Support
                 ' reaches the caller.
                 Return ConfigValues.GetFlag(2948)
 
+            Finally
+                mensaje.Dispose()
+                SMTP.Dispose()
             End Try
 
             Return ERROR_Email_PDF
@@ -286,6 +289,9 @@ Namespace Global.Support
                 ' result is ignored.
                 Dim result As MsgBoxResult = MsgBox(StringTable.ReadString(139353), CType(ConfigValues.GetFlag(2984), MsgBoxStyle), StringTable.ReadString(139342))
                 Return ConfigValues.GetFlag(2988)
+            Finally
+                mensaje.Dispose()
+                SMTP.Dispose()
             End Try
 
             Return ERROR_Email_PDF
