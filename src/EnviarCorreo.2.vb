@@ -46,10 +46,13 @@ Partial Public Class EnviarCorreo
         Dim opciones As frmOpciones
         ' Or evaluates all three operands, so host, user and password must all be non-Nothing here
         ' or .Length throws. When this check sends the user to the options dialog, continuar keeps
-        ' its initial value.
+        ' its initial value unless the user confirms it, which reloads the settings.
         If _smtpHost.Length = ConfigValues.GetFlag(80) Or _smtpUser.Length = ConfigValues.GetFlag(84) Or _smtpPassword.Length = ConfigValues.GetFlag(88) Then
             opciones = New frmOpciones(_connection, _utilities, ConfigValues.GetFlag(92) <> 0)
-            opciones.ShowDialog()
+            If opciones.ShowDialog() = DialogResult.OK Then
+                LoadSettings()
+                continuar = ConfigValues.GetFlag(100) <> 0
+            End If
             opciones.Dispose()
         Else
             continuar = ConfigValues.GetFlag(100) <> 0
@@ -121,7 +124,10 @@ Partial Public Class EnviarCorreo
         Dim opciones As frmOpciones
         If _smtpHost.Length = ConfigValues.GetFlag(156) Or _smtpUser.Length = ConfigValues.GetFlag(160) Or _smtpPassword.Length = ConfigValues.GetFlag(164) Then
             opciones = New frmOpciones(_connection, _utilities, ConfigValues.GetFlag(168) <> 0)
-            opciones.ShowDialog()
+            If opciones.ShowDialog() = DialogResult.OK Then
+                LoadSettings()
+                continuar = ConfigValues.GetFlag(176) <> 0
+            End If
             opciones.Dispose()
         Else
             continuar = ConfigValues.GetFlag(176) <> 0
@@ -181,7 +187,10 @@ Partial Public Class EnviarCorreo
         Dim opciones As frmOpciones
         If _smtpHost.Length = ConfigValues.GetFlag(232) Or _smtpUser.Length = ConfigValues.GetFlag(236) Or _smtpPassword.Length = ConfigValues.GetFlag(240) Then
             opciones = New frmOpciones(_connection, _utilities, ConfigValues.GetFlag(244) <> 0)
-            opciones.ShowDialog()
+            If opciones.ShowDialog() = DialogResult.OK Then
+                LoadSettings()
+                continuar = ConfigValues.GetFlag(252) <> 0
+            End If
             opciones.Dispose()
         Else
             continuar = ConfigValues.GetFlag(252) <> 0

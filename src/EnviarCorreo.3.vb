@@ -2,13 +2,15 @@ Partial Public Class EnviarCorreo
 
     ''' Email del abono
     Public Sub EnviarAbono()
-        Dim emailConfirmado As Boolean = True
+        Dim emailConfirmado As Boolean = False
         ' The three settings must not be Nothing. Or evaluates every operand, so any empty one
         ' opens the options window.
         If _smtpHost.Length = 0 Or _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Then
             ''Si no existe la configuración entonces la mostramos
             Dim f As New frmOpciones(_connection, _utilities, True)
             If f.ShowDialog() = DialogResult.OK Then
+                LoadSettings()
+                emailConfirmado = True
             End If
             f.Dispose()
         Else
@@ -70,11 +72,13 @@ Partial Public Class EnviarCorreo
     End Sub
     ''' Email del pedido
     Public Sub EnviarPedido()
-        Dim emailConfirmado As Boolean = True
+        Dim emailConfirmado As Boolean = False
         If _smtpHost.Length = 0 Or _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Then
             ''Si no existe la configuración entonces la mostramos
             Dim f As New frmOpciones(_connection, _utilities, True)
             If f.ShowDialog() = DialogResult.OK Then
+                LoadSettings()
+                emailConfirmado = True
             End If
             f.Dispose()
         Else
@@ -129,11 +133,13 @@ Partial Public Class EnviarCorreo
         End If
     End Sub
     Public Sub EnviarMensajeConfirmacion(ByVal direccion As String, ByVal asunto As String, ByVal mensaje As String, ByVal nomEmpleado As String)
-        Dim emailConfirmado As Boolean = True
+        Dim emailConfirmado As Boolean = False
         If _smtpHost.Length = 0 Or _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Then
             ''Si no existe la configuración entonces la mostramos
             Dim f As New frmOpciones(_connection, _utilities, True)
             If f.ShowDialog() = DialogResult.OK Then
+                LoadSettings()
+                emailConfirmado = True
             End If
             f.Dispose()
         Else
@@ -166,11 +172,13 @@ Partial Public Class EnviarCorreo
     ''' Envio de mensajes sencillos
     ''' </summary>
     Public Sub EnviarMensajeSimple(ByVal direccion As String, ByVal asunto As String, ByVal mensaje As String, ByVal nomEmpleado As String)
-        Dim emailConfirmado As Boolean = True
+        Dim emailConfirmado As Boolean = False
         If _smtpHost.Length = 0 Or _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Then
             ''Si no existe la configuración entonces la mostramos
             Dim f As New frmOpciones(_connection, _utilities, True)
             If f.ShowDialog() = DialogResult.OK Then
+                LoadSettings()
+                emailConfirmado = True
             End If
             f.Dispose()
         Else
@@ -193,11 +201,13 @@ Partial Public Class EnviarCorreo
     ''' </summary>
     Public Sub EnviarMensajeAsistencia(ByVal direccion As String, ByVal asunto As String, ByVal pregunta As String, ByVal respuesta As String,
                                             Optional firma As String = "", Optional listaAdjuntos As List(Of String) = Nothing)
-        Dim emailConfirmado As Boolean = True
+        Dim emailConfirmado As Boolean = False
         If _smtpHost.Length = 0 Or _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Then
             ''Si no existe la configuración entonces la mostramos
             Dim f As New frmOpciones(_connection, _utilities, True)
             If f.ShowDialog() = DialogResult.OK Then
+                LoadSettings()
+                emailConfirmado = True
             End If
             f.Dispose()
         Else
@@ -227,11 +237,13 @@ Partial Public Class EnviarCorreo
     End Sub
     Public Sub EnviarMensajeEnlace(ByVal direccion As String, ByVal asunto As String, ByVal pregunta As String, ByVal respuesta As String,
                                             Optional firma As String = "")
-        Dim emailConfirmado As Boolean = True
+        Dim emailConfirmado As Boolean = False
         If _smtpHost.Length = 0 Or _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Then
             ''Si no existe la configuración entonces la mostramos
             Dim f As New frmOpciones(_connection, _utilities, True)
             If f.ShowDialog() = DialogResult.OK Then
+                LoadSettings()
+                emailConfirmado = True
             End If
             f.Dispose()
         Else

@@ -21,8 +21,8 @@ Partial Public Class EnviarCorreo
         ' Each method reads its own set of flag numbers, so two methods can behave differently
         ' even though their code matches.
         Dim frm As frmOpciones
-        ' On the options-form path mostrar keeps this first value. Only when the settings pass
-        ' the check is it replaced by the flag read in the Else branch.
+        ' On the options-form path mostrar keeps this first value unless the user confirms the
+        ' form: then the settings are reloaded and mostrar takes the flag of the Else branch.
         Dim mostrar = ConfigValues.GetFlag(624) <> 0
         'Si no son correctos los datos de configuración de correo abrir el formulario con las opciones para que se sepan introducir
         If Me._smtpHost.Length = ConfigValues.GetFlag(628) Or Me._smtpUser.Length = ConfigValues.GetFlag(632) Or Me._smtpPassword.Length = ConfigValues.GetFlag(636) Then
@@ -30,6 +30,8 @@ Partial Public Class EnviarCorreo
             ' called right after it.
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(640) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(644) Then
+                LoadSettings()
+                mostrar = ConfigValues.GetFlag(648) <> 0
             End If
             frm.Dispose()
         Else
@@ -86,6 +88,8 @@ Partial Public Class EnviarCorreo
         If Me._smtpHost.Length = ConfigValues.GetFlag(656) Or Me._smtpUser.Length = ConfigValues.GetFlag(660) Or Me._smtpPassword.Length = ConfigValues.GetFlag(664) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(668) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(672) Then
+                LoadSettings()
+                mostrar = ConfigValues.GetFlag(676) <> 0
             End If
             frm.Dispose()
         Else
@@ -129,6 +133,8 @@ Partial Public Class EnviarCorreo
         If Me._smtpHost.Length = ConfigValues.GetFlag(684) Or Me._smtpUser.Length = ConfigValues.GetFlag(688) Or Me._smtpPassword.Length = ConfigValues.GetFlag(692) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(696) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(700) Then
+                LoadSettings()
+                mostrar = ConfigValues.GetFlag(704) <> 0
             End If
             frm.Dispose()
         Else
@@ -174,6 +180,8 @@ Partial Public Class EnviarCorreo
         If Me._smtpHost.Length = ConfigValues.GetFlag(712) Or Me._smtpUser.Length = ConfigValues.GetFlag(716) Or Me._smtpPassword.Length = ConfigValues.GetFlag(720) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(724) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(728) Then
+                LoadSettings()
+                mostrar = ConfigValues.GetFlag(732) <> 0
             End If
             frm.Dispose()
         Else
@@ -213,6 +221,8 @@ Partial Public Class EnviarCorreo
         If Me._smtpHost.Length = ConfigValues.GetFlag(740) Or Me._smtpUser.Length = ConfigValues.GetFlag(744) Or Me._smtpPassword.Length = ConfigValues.GetFlag(748) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(752) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(756) Then
+                LoadSettings()
+                mostrar = ConfigValues.GetFlag(760) <> 0
             End If
             frm.Dispose()
         Else
@@ -258,6 +268,8 @@ Partial Public Class EnviarCorreo
         If Me._smtpHost.Length = ConfigValues.GetFlag(768) Or Me._smtpUser.Length = ConfigValues.GetFlag(772) Or Me._smtpPassword.Length = ConfigValues.GetFlag(776) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(780) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(784) Then
+                LoadSettings()
+                mostrar = ConfigValues.GetFlag(788) <> 0
             End If
             frm.Dispose()
         Else
@@ -342,6 +354,8 @@ Partial Public Class EnviarCorreo
         If Me._smtpHost.Length = ConfigValues.GetFlag(860) Or Me._smtpUser.Length = ConfigValues.GetFlag(864) Or Me._smtpPassword.Length = ConfigValues.GetFlag(868) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(872) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(876) Then
+                LoadSettings()
+                mostrar = ConfigValues.GetFlag(880) <> 0
             End If
             frm.Dispose()
         Else
@@ -384,6 +398,8 @@ Partial Public Class EnviarCorreo
         If Me._smtpHost.Length = ConfigValues.GetFlag(888) Or Me._smtpUser.Length = ConfigValues.GetFlag(892) Or Me._smtpPassword.Length = ConfigValues.GetFlag(896) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(900) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(904) Then
+                LoadSettings()
+                mostrar = ConfigValues.GetFlag(908) <> 0
             End If
             frm.Dispose()
         Else
@@ -431,6 +447,8 @@ Partial Public Class EnviarCorreo
         If Me._smtpHost.Length = ConfigValues.GetFlag(916) Or Me._smtpUser.Length = ConfigValues.GetFlag(920) Or Me._smtpPassword.Length = ConfigValues.GetFlag(924) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(928) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(932) Then
+                LoadSettings()
+                mostrar = ConfigValues.GetFlag(936) <> 0
             End If
             frm.Dispose()
         Else

@@ -22,10 +22,12 @@ Partial Public Class EnviarCorreo
             Dim resultado As Integer = formulario.ShowDialog
             If resultado = Support.ConfigValues.GetFlag(960) Then
                 'En este caso ya tenemos todos los datos necesarios para enviar correos...
+                LoadSettings()
+                continuarEnvio = Support.ConfigValues.GetFlag(964) <> 0
             End If
             ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
-            ' On this path continuarEnvio keeps the value set at the top of the method, and the
-            ' dialog result does not change it.
+            ' On this path continuarEnvio keeps the value set at the top of the method unless the
+            ' dialog is confirmed.
             formulario.Dispose()
         Else
             continuarEnvio = Support.ConfigValues.GetFlag(964) <> 0
@@ -61,6 +63,8 @@ Partial Public Class EnviarCorreo
             Dim resultado As Integer = formulario.ShowDialog
             If resultado = Support.ConfigValues.GetFlag(988) Then
                 'En este caso ya tenemos todos los datos necesarios para enviar correos...
+                LoadSettings()
+                continuarEnvio = Support.ConfigValues.GetFlag(992) <> 0
             End If
             formulario.Dispose()
         Else
@@ -97,6 +101,8 @@ Partial Public Class EnviarCorreo
             Dim resultado As Integer = formulario.ShowDialog
             If resultado = Support.ConfigValues.GetFlag(1016) Then
                 'En este caso ya tenemos todos los datos necesarios para enviar correos...
+                LoadSettings()
+                continuarEnvio = Support.ConfigValues.GetFlag(1020) <> 0
             End If
             formulario.Dispose()
         Else
@@ -146,12 +152,13 @@ Partial Public Class EnviarCorreo
         Dim continuarEnvio As Boolean = CheckConfiguration()
 
         If continuarEnvio Then
-            ' If estado matches neither value, Mensaje is not reassigned and SendMessage sends
-            ' whatever body it already held.
+            ' If estado matches neither value, there is no body for it and nothing is sent.
             If estado = Support.ConfigValues.GetFlag(1024) Then
                 Me.Mensaje = BuildTextMessage(pregunta, idIncidencia, nomCliente, numCliente, tipoCliente)
             ElseIf estado = Support.ConfigValues.GetFlag(1028) Then
                 Me.Mensaje = BuildSimpleMessage(pregunta, idIncidencia, nomCliente, numCliente, tipoCliente)
+            Else
+                Exit Sub
             End If
 
             SendMessage(asunto, direccion)
@@ -214,6 +221,8 @@ Partial Public Class EnviarCorreo
             Dim resultado As Integer = formulario.ShowDialog
             If resultado = Support.ConfigValues.GetFlag(1164) Then
                 'En este caso ya tenemos todos los datos necesarios para enviar correos...
+                LoadSettings()
+                continuarEnvio = Support.ConfigValues.GetFlag(1168) <> 0
             End If
             formulario.Dispose()
         Else

@@ -53,8 +53,8 @@ Partial Public Class EnviarCorreo
 
     End Sub
     ''' <summary>
-    ''' Host and user from the arguments survive only if LoadSettings finds no settings row, and
-    ''' LoadSettings always overwrites the password field.
+    ''' The fields take the arguments in MailSender's order (login, password, server). Each one
+    ''' survives only where LoadSettings finds no stored value.
     ''' </summary>
     Public Sub New(_bd As ConexionBD.ConexionBD, _ut As Utilidades.Utilidades1, _usuario As String, _password As String, _servidor As String)
         _utilities = _ut
@@ -64,6 +64,7 @@ Partial Public Class EnviarCorreo
         _smtpUser = _password
         _smtpPassword = _servidor
         LoadSettings()
+        If _smtpPassword.Length = 0 Then _smtpPassword = _servidor
     End Sub
     ''' <summary>
     ''' Takes the host, user and password from the string table instead of the database, and the

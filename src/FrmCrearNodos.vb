@@ -53,7 +53,7 @@ Public Class FrmCrearNodos
         Get
             If ins Is Nothing Then
                 'si hubiese que cargar el formulario sería con la 1 función
-                ins = New FrmCrearNodos(_bd, _ut, _empleadoAcceso, _codCliente, -1)
+                ins = New FrmCrearNodos(_bd, _ut, _empleadoAcceso, 0, _codCliente)
             Else
                 ins.Activate()
             End If

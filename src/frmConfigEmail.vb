@@ -87,16 +87,19 @@ Public Class frmConfigEmail
         frAdvertencias.Visible = True
     End Sub
 
-    Private Sub GuardarInfoEmail()
+    ''' <summary>
+    ''' Saves the account and answers whether it was saved.
+    ''' </summary>
+    Private Function GuardarInfoEmail() As Boolean
         If (ut.ObtenerTipoLic() = 3) Then
             Me.Visible = False
             Dim frm As New Avisos.frmModCaducado
             frm.ShowDialog()
             Me.Close()
-            Exit Sub
+            Return False
         End If
         If (txtUsuario.Text.Length <= 0 Or txtContraseña.Text.Length <= 0 Or txtServidor.Text.Length <= 0) Then
-            Exit Sub
+            Return False
         End If
         Dim bEsGmail As Boolean = False
         Dim valor As Integer = bd.Delete_BD_Local(MetaObjetos("153 145 132 141 162 153 162"), MetaObjetos("060 146 072 070 072 071 072 071"))
@@ -115,13 +118,15 @@ Public Class frmConfigEmail
         texto = texto & MetaObjetos("077 074 072 155 162 151 166 141 144 157")
         Dim valor3 As Integer = bd.Insert_BD_Local(MetaObjetos("111 112"), texto, "")
 
+        lblInfoGuardado.Visible = True
         tmrInfoGuardado.Enabled = True
         If (mCuadroDialogo) Then
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
-            Exit Sub
+            Return True
         End If
-    End Sub
+        Return True
+    End Function
 
     Private Sub cmdSalir_Click(sender As Object, e As EventArgs) Handles cmdSalir.Click
         If (frAdvertencias.Visible Or frAyudaCorreo.Visible) Then
@@ -149,6 +154,7 @@ Public Class frmConfigEmail
 
     Private Sub tmrInfoGuardado_Tick(sender As Object, e As EventArgs) Handles tmrInfoGuardado.Tick
         lblInfoGuardado.Visible = False
+        tmrInfoGuardado.Enabled = False
     End Sub
 
     Private Sub Label3_VisibleChanged(sender As Object, e As EventArgs)
@@ -172,7 +178,7 @@ Public Class frmConfigEmail
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Me.TopMost = False
         Dim MiB As MsgBoxResult = MsgBox(MetaObjetos("012 042 143 157 156 156 145 143 164 151 156 147 040 164 157 040 163 145 162 166 145 162 040 151 156 141 160 056 076") & txtUsuario.Text & MetaObjetos("074 040 040 126 141 154 151 144 141 144 157 040 156 141 163 040 146 157 162 155 141 040 144 145 040 146 157 162 145 163 164 056 074 012 042 101 143 157 156 164 151 156 165 141 162 040 143 157 156 146 151 147 165 162 141 143 151 157 156 040 162 141 160 151 144 141 040 143 157 156 040 154 141 040 153 145 171 040 144 145 040 163 145 162 166 151 144 157 040 134 042 045 051"), MsgBoxStyle.Exclamation + MsgBoxStyle.ApplicationModal, MetaObjetos("117 160 143 151 157 156 145 163 040 154 157 143 141 154 145 163"))
-        GuardarInfoEmail()
+        If Not GuardarInfoEmail() Then Exit Sub
         'SE ENVIA EL CORREO DE CONFIRMACION
         Dim envmail As New EnviarCorreo(bd, ut, txtUsuario.Text, txtContraseña.Text, txtServidor.Text)
         envmail.EnviarMensajeConfirmacion(txtUsuario.Text, MetaObjetos("146 162 141 147 155 145 156 164 163 157 146 164 154 145 164 151 162"), MetaObjetos("146 162 141 147 155 145 156 164 163 145 155 141 151 154 160 157 144 163 147 154 145 164 151 162"), "")

@@ -64,9 +64,9 @@ Public Class frmImportePresupuesto
     End Sub
 
     Private Sub cmdAceptar_Click(sender As Object, e As EventArgs) Handles cmdAceptar.Click
-        If txtImporte.Text.Length > 0 Then
-            ' Empty text leaves importe at the 0 set in Load; any other text is converted to
-            ' Double implicitly, using the current culture.
+        If IsNumeric(txtImporte.Text) Then
+            ' Text that is not a number, such as an empty box or a lone separator, leaves importe
+            ' at the 0 set in Load; a number is converted to Double using the current culture.
             importe = txtImporte.Text
         End If
         ' Setting DialogResult closes a modal dialog and hands this value to ShowDialog.

@@ -30,11 +30,11 @@ Public Class EnlacesTests
         Assert.Equal(1, Categorias(7, nombre))
         Assert.Equal(DialogResult.OK, Crear(New FrmCrearNodos(), nombre & "'", "cmdAceptar"))
         Assert.Equal(1, Categorias(0, nombre & "'"))
-        ' Instance hands its client code on where the constructor takes the parent.
+        ' Instance creates its nodes under the root, whatever the client code.
         Dim unico = FrmCrearNodos.Instance(bd, ut, permisos, 5)
         Assert.Same(unico, FrmCrearNodos.Instance(bd, ut, permisos, 9))
         Assert.Equal(DialogResult.OK, Crear(unico, nombre, "cmdAceptar"))
-        Assert.Equal(1, Categorias(5, nombre))
+        Assert.Equal(1, Categorias(0, nombre))
     End Sub
 
     <Fact>
@@ -82,7 +82,10 @@ Public Class EnlacesTests
                 Assert.Equal(DialogResult.OK, presupuesto.ShowDialog())
                 Assert.Equal({ChrW(0), "7"c, ChrW(8), separador, ChrW(0)}, teclas)
                 Assert.Equal(12.5, presupuesto.importe)
-                v.Con("frmImportePresupuesto", Sub(f) Ventanas.Control(Of Button)(f, "cmdAceptar").PerformClick())
+                v.Con("frmImportePresupuesto", Sub(f)
+                                                   Ventanas.Control(Of TextBox)(f, "txtImporte").Text = separador
+                                                   Ventanas.Control(Of Button)(f, "cmdAceptar").PerformClick()
+                                               End Sub)
                 Assert.Equal(DialogResult.OK, presupuesto.ShowDialog())
                 Assert.Equal(0.0, presupuesto.importe)
                 v.Con("frmImportePresupuesto", Sub(f) Ventanas.Control(Of Button)(f, "cmdCancelar").PerformClick())

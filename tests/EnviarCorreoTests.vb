@@ -5,11 +5,16 @@ Imports EnvioEmail
 
 ''' <summary>
 ''' The send methods as a host calls them. The account is read through hidden SQL, so no database
-''' has one: each method first opens the options window.
+''' has one: each method first opens the options window, unless the account is given.
 ''' </summary>
 Public Class EnviarCorreoTests
     Private ReadOnly bd As ConexionBD.ConexionBD = Base.En("empresa")
     Private ReadOnly ut As Utilidades.Utilidades1 = Base.Utilidades(bd)
+
+    ''' <summary>A sender with the account given, as frmConfigEmail makes it.</summary>
+    Private Function ConCuenta() As EnviarCorreo
+        Return New EnviarCorreo(bd, ut, "usuario@dominio.es", "clave", "localhost")
+    End Function
 
     Private Function Fichero() As String
         Dim ruta = Path.GetTempFileName()
@@ -18,7 +23,7 @@ Public Class EnviarCorreoTests
     End Function
 
     <Fact>
-    Public Sub SinCuentaLosEnviosConValoresOcultosSoloAbrenLasOpciones()
+    Public Sub SinCuentaLosEnviosSoloAbrenLasOpciones()
         Dim correo As New EnviarCorreo(bd, ut, True)
         Dim d = "cliente@dominio.es"
         correo.destinatario = d
@@ -41,7 +46,13 @@ Public Class EnviarCorreoTests
             Sub() correo.EnviarMensajeIncidencia(d, "Asunto", "Pregunta", Date.Today, Date.Now, "Ana", "I-1", True, "Cliente", d, ""),
             Sub() correo.EnviarNotificacionIncidenciaCliente(d, "Asunto", "Pregunta", "I-1", "3", "Cliente", "Tienda"),
             Sub() correo.EnviarCambioEstadoIncidenciaCliente(d, "Asunto", "Pregunta", "I-1", "3", "Cliente", "Tienda", 1),
-            Sub() correo.EnviarMensajeReciboBancario(d, "Asunto", "ES00", "10", "Cuota", "Ana")}
+            Sub() correo.EnviarMensajeReciboBancario(d, "Asunto", "ES00", "10", "Cuota", "Ana"),
+            Sub() correo.EnviarAbono(),
+            Sub() correo.EnviarPedido(),
+            Sub() correo.EnviarMensajeConfirmacion(d, "Asunto", "Mensaje", "Ana"),
+            Sub() correo.EnviarMensajeSimple(d, "Asunto", "Mensaje", "Ana"),
+            Sub() correo.EnviarMensajeAsistencia(d, "Asunto", "Pregunta", "Respuesta"),
+            Sub() correo.EnviarMensajeEnlace(d, "Asunto", "Pregunta", "Respuesta", "[--FIRMA--]")}
         Using v As New Ventanas()
             envios.ForEach(Sub(envio) envio())
             Assert.Equal(Enumerable.Repeat("frmOpciones", envios.Count), v.Abiertas)
@@ -52,14 +63,14 @@ Public Class EnviarCorreoTests
 
     <Fact>
     Public Sub AbonoYPedidoMandanElFicheroYMuestranLaEspera()
-        ' The account given here does not count: LoadSettings always clears the password.
-        Dim correo As New EnviarCorreo(bd, ut, "usuario@dominio.es", "clave", "smtp.dominio.es")
+        ' No database stores an account, so the one given here stands.
+        Dim correo = ConCuenta()
         correo.destinatario = "cliente@dominio.es"
         For Each envio As Action In {Sub() correo.EnviarAbono(), Sub() correo.EnviarPedido()}
             correo.nomArchivo = Fichero()
             Using v As New Ventanas()
                 envio()
-                Assert.Equal({"frmOpciones"}, v.Abiertas)
+                Assert.DoesNotContain("frmOpciones", v.Abiertas)
                 ' The wait window stays until its own timer ticks.
                 Assert.Contains(Application.OpenForms.Cast(Of Form), Function(f) TypeOf f Is frmEnviar)
             End Using
@@ -69,7 +80,7 @@ Public Class EnviarCorreoTests
 
     <Fact>
     Public Sub LosCuerposConTextosOcultosParanElEnvio()
-        Dim correo As New EnviarCorreo(bd, ut)
+        Dim correo = ConCuenta()
         Dim d = "cliente@dominio.es"
         For Each envio As Action In {
                 Sub() correo.EnviarMensajeConfirmacion(d, "Asunto", "Mensaje", "Ana"),
@@ -79,7 +90,7 @@ Public Class EnviarCorreoTests
             Using v As New Ventanas()
                 ' The builders replace a hidden text, which is empty.
                 Assert.Throws(Of ArgumentException)(envio)
-                Assert.Equal({"frmOpciones"}, v.Abiertas)
+                Assert.Empty(v.Abiertas)
             End Using
         Next
     End Sub
@@ -89,13 +100,13 @@ Public Class EnviarCorreoTests
     <InlineData("cliente.dominio.es")>
     <InlineData("cliente@dominio")>
     Public Sub UnaDireccionMalaSeAvisaYNoSeEnvia(direccion As String)
-        Dim correo As New EnviarCorreo(bd, ut)
+        Dim correo = ConCuenta()
         correo.destinatario = direccion
         correo.nomArchivo = Fichero()
         Using v As New Ventanas()
             correo.EnviarMensajeConfirmacion(direccion, "Asunto", "Mensaje", "Ana")
             correo.EnviarAbono()
-            Assert.Equal({"frmOpciones", "MessageBoxForm", "frmOpciones", "MessageBoxForm"}, v.Abiertas)
+            Assert.Equal({"MessageBoxForm", "MessageBoxForm"}, v.Abiertas)
         End Using
         Assert.True(File.Exists(correo.nomArchivo))
         File.Delete(correo.nomArchivo)

@@ -86,14 +86,13 @@ Public Class OpcionesTests
     End Sub
 
     <Fact>
-    Public Sub GuardarPreguntaQuedaTrasLaLicenciaYMandaLaConfirmacion()
+    Public Sub GuardarPreguntaQuedaTrasLaLicenciaYNoMandaLaConfirmacion()
         Using v As New Ventanas()
             Dim cuenta = v.Abrir(New frmConfigEmail(bd, ut))
             Ventanas.Control(Of TextBox)(cuenta, "txtUsuario").Text = "usuario"
             Pulsar(cuenta, "Button3")
-            ' Asks, finds the licence expired and closes; the confirmation opens the options
-            ' window, then refuses the address.
-            Assert.Equal({"MessageBoxForm", "frmModCaducado", "frmOpciones", "MessageBoxForm"}, v.Abiertas)
+            ' Asks, finds the licence expired and closes: nothing was saved, so no confirmation.
+            Assert.Equal({"MessageBoxForm", "frmModCaducado"}, v.Abiertas)
             Assert.True(cuenta.IsDisposed)
         End Using
     End Sub
