@@ -5,7 +5,7 @@ Partial Public Class EnviarCorreo
         Dim emailConfirmado As Boolean = False
         ' The three settings must not be Nothing. Or evaluates every operand, so any empty one
         ' opens the options window.
-        If _smtpHost.Length = 0 Or _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Then
+        If _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Or _smtpHost.Length = 0 Then
             ''Si no existe la configuración entonces la mostramos
             Dim f As New frmOpciones(_connection, _utilities, True)
             If f.ShowDialog() = DialogResult.OK Then
@@ -34,7 +34,7 @@ Partial Public Class EnviarCorreo
                     Dim listaAdjuntos As New List(Of String)
                     listaAdjuntos.Add(nomArchivo)
                     ''Asunto, mensaje, destinatario y lista de archivos
-                    _message = New Support.MailSender(_senderName, _smtpHost, _smtpUser, _smtpPassword, asunto, cuerpo, destinatario,
+                    _message = New Support.MailSender(_senderName, _smtpUser, _smtpPassword, _smtpHost, asunto, cuerpo, destinatario,
                                                                       listaAdjuntos, _enableSsl)
                     ' The send runs on its own thread. The loop below polls it so the UI thread
                     ' keeps pumping messages and the wait form stays responsive.
@@ -73,7 +73,7 @@ Partial Public Class EnviarCorreo
     ''' Email del pedido
     Public Sub EnviarPedido()
         Dim emailConfirmado As Boolean = False
-        If _smtpHost.Length = 0 Or _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Then
+        If _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Or _smtpHost.Length = 0 Then
             ''Si no existe la configuración entonces la mostramos
             Dim f As New frmOpciones(_connection, _utilities, True)
             If f.ShowDialog() = DialogResult.OK Then
@@ -102,7 +102,7 @@ Partial Public Class EnviarCorreo
                     Dim listaAdjuntos As New List(Of String)
                     listaAdjuntos.Add(nomArchivo)
                     ''Asunto, mensaje, destinatario y lista de archivos
-                    _message = New Support.MailSender(_senderName, _smtpHost, _smtpUser, _smtpPassword, asunto, cuerpo, destinatario,
+                    _message = New Support.MailSender(_senderName, _smtpUser, _smtpPassword, _smtpHost, asunto, cuerpo, destinatario,
                                                                       listaAdjuntos, _enableSsl)
                     ' Same flow as EnviarAbono, but with the order subject, the contact summary
                     ' body and the order send routine.
@@ -134,7 +134,7 @@ Partial Public Class EnviarCorreo
     End Sub
     Public Sub EnviarMensajeConfirmacion(ByVal direccion As String, ByVal asunto As String, ByVal mensaje As String, ByVal nomEmpleado As String)
         Dim emailConfirmado As Boolean = False
-        If _smtpHost.Length = 0 Or _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Then
+        If _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Or _smtpHost.Length = 0 Then
             ''Si no existe la configuración entonces la mostramos
             Dim f As New frmOpciones(_connection, _utilities, True)
             If f.ShowDialog() = DialogResult.OK Then
@@ -156,7 +156,7 @@ Partial Public Class EnviarCorreo
                 ' is left untouched.
                 mensaje = BuildReportBody(mensaje, nomEmpleado)
                 ''Enviamos el email con un envio normal
-                Dim objMensaje As New Support.MailSender(_senderName, _smtpHost, _smtpUser, _smtpPassword, asunto, mensaje, direccion, Nothing, _enableSsl)
+                Dim objMensaje As New Support.MailSender(_senderName, _smtpUser, _smtpPassword, _smtpHost, asunto, mensaje, direccion, Nothing, _enableSsl)
 
                 ' This send runs synchronously on the calling thread, with no wait form. Only a
                 ' False result raises the notice.
@@ -173,7 +173,7 @@ Partial Public Class EnviarCorreo
     ''' </summary>
     Public Sub EnviarMensajeSimple(ByVal direccion As String, ByVal asunto As String, ByVal mensaje As String, ByVal nomEmpleado As String)
         Dim emailConfirmado As Boolean = False
-        If _smtpHost.Length = 0 Or _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Then
+        If _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Or _smtpHost.Length = 0 Then
             ''Si no existe la configuración entonces la mostramos
             Dim f As New frmOpciones(_connection, _utilities, True)
             If f.ShowDialog() = DialogResult.OK Then
@@ -189,7 +189,7 @@ Partial Public Class EnviarCorreo
             ' This path has no IsValidEmail check. The address goes straight to the sender.
             mensaje = BuildReportBody(mensaje, nomEmpleado)
             ''Enviamos el email con un envio normal
-            _message = New Support.MailSender(_senderName, _smtpHost, _smtpUser, _smtpPassword, asunto, mensaje, direccion, Nothing, _enableSsl)
+            _message = New Support.MailSender(_senderName, _smtpUser, _smtpPassword, _smtpHost, asunto, mensaje, direccion, Nothing, _enableSsl)
             _sendThread = New Threading.Thread(AddressOf _message.enviarCorreoReseteoClave)
             ' StartAndWait starts the thread assigned just above. _sendThread must be a fresh,
             ' unstarted thread before this call.
@@ -202,7 +202,7 @@ Partial Public Class EnviarCorreo
     Public Sub EnviarMensajeAsistencia(ByVal direccion As String, ByVal asunto As String, ByVal pregunta As String, ByVal respuesta As String,
                                             Optional firma As String = "", Optional listaAdjuntos As List(Of String) = Nothing)
         Dim emailConfirmado As Boolean = False
-        If _smtpHost.Length = 0 Or _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Then
+        If _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Or _smtpHost.Length = 0 Then
             ''Si no existe la configuración entonces la mostramos
             Dim f As New frmOpciones(_connection, _utilities, True)
             If f.ShowDialog() = DialogResult.OK Then
@@ -228,7 +228,7 @@ Partial Public Class EnviarCorreo
                 Mensaje = BuildPayload(pregunta, respuesta, firma)
 
                 ''Enviamos el email con un envio normal
-                _message = New Support.MailSender("Reply-to " & nombreFirma, _smtpHost, _smtpUser, _smtpPassword, asunto, Mensaje, direccion, listaAdjuntos, _enableSsl)
+                _message = New Support.MailSender("Reply-to " & nombreFirma, _smtpUser, _smtpPassword, _smtpHost, asunto, Mensaje, direccion, listaAdjuntos, _enableSsl)
 
                 _sendThread = New Threading.Thread(AddressOf _message.enviarCorreoSoporte)
                 Call StartAndWait()
@@ -238,7 +238,7 @@ Partial Public Class EnviarCorreo
     Public Sub EnviarMensajeEnlace(ByVal direccion As String, ByVal asunto As String, ByVal pregunta As String, ByVal respuesta As String,
                                             Optional firma As String = "")
         Dim emailConfirmado As Boolean = False
-        If _smtpHost.Length = 0 Or _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Then
+        If _smtpUser.Length = 0 Or _smtpPassword.Length = 0 Or _smtpHost.Length = 0 Then
             ''Si no existe la configuración entonces la mostramos
             Dim f As New frmOpciones(_connection, _utilities, True)
             If f.ShowDialog() = DialogResult.OK Then
@@ -265,7 +265,7 @@ Partial Public Class EnviarCorreo
                 ' This also writes the public Mensaje field.
                 Mensaje = BuildRecipientMessage(pregunta, respuesta, firma)
                 ''Enviamos el email con un envio normal
-                _message = New Support.MailSender("Reply-to " & nombreFirma, _smtpHost, _smtpUser, _smtpPassword, asunto, Mensaje, direccion, Nothing, _enableSsl)
+                _message = New Support.MailSender("Reply-to " & nombreFirma, _smtpUser, _smtpPassword, _smtpHost, asunto, Mensaje, direccion, Nothing, _enableSsl)
 
                 _sendThread = New Threading.Thread(AddressOf _message.enviarCorreoEnlace)
                 Call StartAndWait()

@@ -25,7 +25,7 @@ Partial Public Class EnviarCorreo
         ' form: then the settings are reloaded and mostrar takes the flag of the Else branch.
         Dim mostrar = ConfigValues.GetFlag(624) <> 0
         'Si no son correctos los datos de configuración de correo abrir el formulario con las opciones para que se sepan introducir
-        If Me._smtpHost.Length = ConfigValues.GetFlag(628) Or Me._smtpUser.Length = ConfigValues.GetFlag(632) Or Me._smtpPassword.Length = ConfigValues.GetFlag(636) Then
+        If Me._smtpUser.Length = ConfigValues.GetFlag(628) Or Me._smtpPassword.Length = ConfigValues.GetFlag(632) Or Me._smtpHost.Length = ConfigValues.GetFlag(636) Then
             ' ShowDialog does not dispose the form when it closes, which is why Dispose is
             ' called right after it.
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(640) <> 0)
@@ -51,7 +51,7 @@ Partial Public Class EnviarCorreo
                 Me.Mensaje = BuildRequestPayload(codPrograma, nombrePrograma, nombreCliente)
                 ' The subject starts with a space and carries no customer name; only
                 ' nombrePrograma is appended.
-                Me._message = New MailSender(remitente, Me._smtpHost, Me._smtpUser, Me._smtpPassword, " ha actualizado " & nombrePrograma, Me.Mensaje, direccion, Nothing, Me._enableSsl)
+                Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost, " ha actualizado " & nombrePrograma, Me.Mensaje, direccion, Nothing, Me._enableSsl)
                 ' AddressOf binds the delegate to the MailSender held in _message at this
                 ' moment, so a later send that replaces _message does not change which message
                 ' this thread sends.
@@ -85,7 +85,7 @@ Partial Public Class EnviarCorreo
         Dim frm As frmOpciones
         Dim mostrar = ConfigValues.GetFlag(652) <> 0
         'Si no son correctos los datos de configuración de correo abrir el formulario con las opciones para que se sepan introducir
-        If Me._smtpHost.Length = ConfigValues.GetFlag(656) Or Me._smtpUser.Length = ConfigValues.GetFlag(660) Or Me._smtpPassword.Length = ConfigValues.GetFlag(664) Then
+        If Me._smtpUser.Length = ConfigValues.GetFlag(656) Or Me._smtpPassword.Length = ConfigValues.GetFlag(660) Or Me._smtpHost.Length = ConfigValues.GetFlag(664) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(668) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(672) Then
                 LoadSettings()
@@ -104,7 +104,7 @@ Partial Public Class EnviarCorreo
                 ' The & operator treats Nothing as an empty string, so a Nothing descripcion
                 ' gives a subject beginning with " a " instead of throwing.
                 Me.Mensaje = BuildDetailedPayload(codPrograma, nombrePrograma, nombreCliente, descripcion, enlace, pregunta)
-                Me._message = New MailSender(remitente, Me._smtpHost, Me._smtpUser, Me._smtpPassword,
+                Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost,
                                              descripcion & " a " & nombrePrograma, Me.Mensaje,
                                              direccion, Nothing, Me._enableSsl)
                 Me._sendThread = New Threading.Thread(AddressOf Me._message.CrearYEnviarCorreo)
@@ -130,7 +130,7 @@ Partial Public Class EnviarCorreo
         Dim frm As frmOpciones
         Dim mostrar = ConfigValues.GetFlag(680) <> 0
         'Si no son correctos los datos de configuración de correo abrir el formulario con las opciones para que se sepan introducir
-        If Me._smtpHost.Length = ConfigValues.GetFlag(684) Or Me._smtpUser.Length = ConfigValues.GetFlag(688) Or Me._smtpPassword.Length = ConfigValues.GetFlag(692) Then
+        If Me._smtpUser.Length = ConfigValues.GetFlag(684) Or Me._smtpPassword.Length = ConfigValues.GetFlag(688) Or Me._smtpHost.Length = ConfigValues.GetFlag(692) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(696) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(700) Then
                 LoadSettings()
@@ -152,7 +152,7 @@ Partial Public Class EnviarCorreo
                 Else
                     Me.Mensaje = BuildPaymentMessage(nombreCliente, nombrePrograma, webEmpresa, importe)
                 End If
-                Me._message = New MailSender(remitente, Me._smtpHost, Me._smtpUser, Me._smtpPassword,
+                Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost,
                                              " Pago no completado de " & nombrePrograma, Me.Mensaje,
                                              direccion, Nothing, Me._enableSsl)
                 _sendThread = New System.Threading.Thread(AddressOf _message.CrearYEnviarCorreo)
@@ -177,7 +177,7 @@ Partial Public Class EnviarCorreo
         Dim frm As frmOpciones
         Dim mostrar = ConfigValues.GetFlag(708) <> 0
         'Si no son correctos los datos de configuración de correo abrir el formulario con las opciones para que se sepan introducir
-        If Me._smtpHost.Length = ConfigValues.GetFlag(712) Or Me._smtpUser.Length = ConfigValues.GetFlag(716) Or Me._smtpPassword.Length = ConfigValues.GetFlag(720) Then
+        If Me._smtpUser.Length = ConfigValues.GetFlag(712) Or Me._smtpPassword.Length = ConfigValues.GetFlag(716) Or Me._smtpHost.Length = ConfigValues.GetFlag(720) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(724) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(728) Then
                 LoadSettings()
@@ -192,7 +192,7 @@ Partial Public Class EnviarCorreo
             If IsValidEmail(direccion) Then
 
                 Me.Mensaje = BuildNotificationMessage(nombreCliente, nombrePrograma, webEmpresa)
-                Me._message = New MailSender(remitente, Me._smtpHost, Me._smtpUser, Me._smtpPassword,
+                Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost,
                                              " Confirmacion de " & nombrePrograma, Me.Mensaje,
                                              direccion, Nothing, Me._enableSsl)
                 _sendThread = New System.Threading.Thread(AddressOf _message.CrearYEnviarCorreo)
@@ -218,7 +218,7 @@ Partial Public Class EnviarCorreo
         Dim frm As frmOpciones
         Dim mostrar = ConfigValues.GetFlag(736) <> 0
         'Si no son correctos los datos de configuración de correo abrir el formulario con las opciones para que se sepan introducir
-        If Me._smtpHost.Length = ConfigValues.GetFlag(740) Or Me._smtpUser.Length = ConfigValues.GetFlag(744) Or Me._smtpPassword.Length = ConfigValues.GetFlag(748) Then
+        If Me._smtpUser.Length = ConfigValues.GetFlag(740) Or Me._smtpPassword.Length = ConfigValues.GetFlag(744) Or Me._smtpHost.Length = ConfigValues.GetFlag(748) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(752) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(756) Then
                 LoadSettings()
@@ -233,7 +233,7 @@ Partial Public Class EnviarCorreo
             If IsValidEmail(direccion) Then
 
                 Me.Mensaje = BuildAlertMessage(nombreCliente, nombrePrograma, webEmpresa)
-                Me._message = New MailSender(remitente, Me._smtpHost, Me._smtpUser, Me._smtpPassword,
+                Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost,
                                              " Recordatorio de renovacion anual " & nombrePrograma, Me.Mensaje,
                                              direccion, Nothing, Me._enableSsl)
                 _sendThread = New System.Threading.Thread(AddressOf _message.CrearYEnviarCorreo)
@@ -265,7 +265,7 @@ Partial Public Class EnviarCorreo
         Dim frm As frmOpciones
         Dim mostrar = ConfigValues.GetFlag(764) <> 0
         'Si no son correctos los datos de configuración de correo abrir el formulario con las opciones para que se sepan introducir
-        If Me._smtpHost.Length = ConfigValues.GetFlag(768) Or Me._smtpUser.Length = ConfigValues.GetFlag(772) Or Me._smtpPassword.Length = ConfigValues.GetFlag(776) Then
+        If Me._smtpUser.Length = ConfigValues.GetFlag(768) Or Me._smtpPassword.Length = ConfigValues.GetFlag(772) Or Me._smtpHost.Length = ConfigValues.GetFlag(776) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(780) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(784) Then
                 LoadSettings()
@@ -280,7 +280,7 @@ Partial Public Class EnviarCorreo
             If IsValidEmail(direccion) Then
 
                 Me.Mensaje = BuildPromotionMessage(nombreCliente, nombrePrograma, webEmpresa, Descuento, Id)
-                Me._message = New MailSender(remitente, Me._smtpHost, Me._smtpUser, Me._smtpPassword,
+                Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost,
                                              "Promoción en " & nombrePrograma, Me.Mensaje,
                                              direccion, Nothing, Me._enableSsl)
                 _sendThread = New System.Threading.Thread(AddressOf _message.CrearYEnviarCorreo)
@@ -351,7 +351,7 @@ Partial Public Class EnviarCorreo
         Dim frm As frmOpciones
         Dim mostrar = ConfigValues.GetFlag(856) <> 0
         'Si no son correctos los datos de configuración de correo abrir el formulario con las opciones para que se sepan introducir
-        If Me._smtpHost.Length = ConfigValues.GetFlag(860) Or Me._smtpUser.Length = ConfigValues.GetFlag(864) Or Me._smtpPassword.Length = ConfigValues.GetFlag(868) Then
+        If Me._smtpUser.Length = ConfigValues.GetFlag(860) Or Me._smtpPassword.Length = ConfigValues.GetFlag(864) Or Me._smtpHost.Length = ConfigValues.GetFlag(868) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(872) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(876) Then
                 LoadSettings()
@@ -366,7 +366,7 @@ Partial Public Class EnviarCorreo
             If IsValidEmail(direccion) Then
 
                 Me.Mensaje = BuildConfirmationMessage(nombreCliente, nombrePrograma, webEmpresa)
-                Me._message = New MailSender(remitente, Me._smtpHost, Me._smtpUser, Me._smtpPassword,
+                Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost,
                                              "Caducidad de " & nombrePrograma, Me.Mensaje,
                                              direccion, Nothing, Me._enableSsl)
                 _sendThread = New System.Threading.Thread(AddressOf _message.CrearYEnviarCorreo)
@@ -395,7 +395,7 @@ Partial Public Class EnviarCorreo
         Dim frm As frmOpciones
         Dim mostrar = ConfigValues.GetFlag(884) <> 0
         'Si no son correctos los datos de configuración de correo abrir el formulario con las opciones para que se sepan introducir
-        If Me._smtpHost.Length = ConfigValues.GetFlag(888) Or Me._smtpUser.Length = ConfigValues.GetFlag(892) Or Me._smtpPassword.Length = ConfigValues.GetFlag(896) Then
+        If Me._smtpUser.Length = ConfigValues.GetFlag(888) Or Me._smtpPassword.Length = ConfigValues.GetFlag(892) Or Me._smtpHost.Length = ConfigValues.GetFlag(896) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(900) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(904) Then
                 LoadSettings()
@@ -414,7 +414,7 @@ Partial Public Class EnviarCorreo
                 Me.Mensaje = ComposeMail(nombreCliente, numRegistro, nombrePrograma, webEmpresa)
                 ' The subject names remitente, not nombreCliente, and is the same in both
                 ' registration senders. Only the body builder differs.
-                Me._message = New MailSender(remitente, Me._smtpHost, Me._smtpUser, Me._smtpPassword,
+                Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost,
                                              remitente & " ha registrado " & nombrePrograma, Me.Mensaje,
                                              direccion, Nothing, Me._enableSsl)
                 _sendThread = New System.Threading.Thread(AddressOf _message.CrearYEnviarCorreo)
@@ -444,7 +444,7 @@ Partial Public Class EnviarCorreo
         Dim frm As frmOpciones
         Dim mostrar = ConfigValues.GetFlag(912) <> 0
         'Si no son correctos los datos de configuración de correo abrir el formulario con las opciones para que se sepan introducir
-        If Me._smtpHost.Length = ConfigValues.GetFlag(916) Or Me._smtpUser.Length = ConfigValues.GetFlag(920) Or Me._smtpPassword.Length = ConfigValues.GetFlag(924) Then
+        If Me._smtpUser.Length = ConfigValues.GetFlag(916) Or Me._smtpPassword.Length = ConfigValues.GetFlag(920) Or Me._smtpHost.Length = ConfigValues.GetFlag(924) Then
             frm = New frmOpciones(Me._connection, Me._utilities, ConfigValues.GetFlag(928) <> 0)
             If frm.ShowDialog = ConfigValues.GetFlag(932) Then
                 LoadSettings()
@@ -462,7 +462,7 @@ Partial Public Class EnviarCorreo
                 ' ComposeMailAlternate is the only difference, and it takes its arguments in
                 ' the same order as ComposeMail.
                 Me.Mensaje = ComposeMailAlternate(nombreCliente, numRegistro, nombrePrograma, webEmpresa)
-                Me._message = New MailSender(remitente, Me._smtpHost, Me._smtpUser, Me._smtpPassword,
+                Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost,
                                              remitente & " ha registrado " & nombrePrograma, Me.Mensaje,
                                              direccion, Nothing, Me._enableSsl)
                 _sendThread = New System.Threading.Thread(AddressOf _message.CrearYEnviarCorreo)

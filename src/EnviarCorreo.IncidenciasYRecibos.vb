@@ -13,10 +13,10 @@ Partial Public Class EnviarCorreo
         'Llamamos a la ventana de configuración de los parámetros de correos electrónicos, si faltase alguno o alguno fuese incorrecto
         Dim continuarEnvio As Boolean = Support.ConfigValues.GetFlag(940) <> 0
 
-        ' Or does not short-circuit, so all three Length calls always run. _smtpHost, _smtpUser
-        ' and _smtpPassword must all be non-Nothing here, or this line throws
+        ' Or does not short-circuit, so all three Length calls always run. _smtpUser,
+        ' _smtpPassword and _smtpHost must all be non-Nothing here, or this line throws
         ' NullReferenceException.
-        If _smtpHost.Length = Support.ConfigValues.GetFlag(944) Or _smtpUser.Length = Support.ConfigValues.GetFlag(948) Or _smtpPassword.Length = Support.ConfigValues.GetFlag(952) Then
+        If _smtpUser.Length = Support.ConfigValues.GetFlag(944) Or _smtpPassword.Length = Support.ConfigValues.GetFlag(948) Or _smtpHost.Length = Support.ConfigValues.GetFlag(952) Then
             Dim formulario As EnvioEmail.frmOpciones
             formulario = New EnvioEmail.frmOpciones(_connection, _utilities, Support.ConfigValues.GetFlag(956) <> 0)
             Dim resultado As Integer = formulario.ShowDialog
@@ -42,7 +42,7 @@ Partial Public Class EnviarCorreo
 
                 ' The subject is the remitente argument followed by a fixed table string, and the
                 ' same argument is also used as the sender name.
-                Me._message = New Support.MailSender(remitente, Me._smtpHost, Me._smtpUser, Me._smtpPassword, remitente & Support.StringTable.ReadString(7937), Mensaje, direccion, Nothing, Me._enableSsl)
+                Me._message = New Support.MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost, remitente & Support.StringTable.ReadString(7937), Mensaje, direccion, Nothing, Me._enableSsl)
 
                 ' AddressOf binds the delegate to the MailSender instance held at this point, so a
                 ' later reassignment of _message does not change what this thread sends.
@@ -57,7 +57,7 @@ Partial Public Class EnviarCorreo
         Dim continuarEnvio As Boolean = Support.ConfigValues.GetFlag(968) <> 0
 
         'Llamamos a la ventana de configuración de los parámetros de correos electrónicos, si faltase alguno o alguno fuese incorrecto
-        If _smtpHost.Length = Support.ConfigValues.GetFlag(972) Or _smtpUser.Length = Support.ConfigValues.GetFlag(976) Or _smtpPassword.Length = Support.ConfigValues.GetFlag(980) Then
+        If _smtpUser.Length = Support.ConfigValues.GetFlag(972) Or _smtpPassword.Length = Support.ConfigValues.GetFlag(976) Or _smtpHost.Length = Support.ConfigValues.GetFlag(980) Then
             Dim formulario As EnvioEmail.frmOpciones
             formulario = New EnvioEmail.frmOpciones(_connection, _utilities, Support.ConfigValues.GetFlag(984) <> 0)
             Dim resultado As Integer = formulario.ShowDialog
@@ -77,7 +77,7 @@ Partial Public Class EnviarCorreo
                 Mensaje = BuildEmailBody(codPrograma, nombrePrograma, nombreCliente)
 
                 ' The subject is a fixed table string followed by nombrePrograma.
-                Me._message = New Support.MailSender(remitente, Me._smtpHost, Me._smtpUser, Me._smtpPassword, Support.StringTable.ReadString(7958) & nombrePrograma, Mensaje, direccion, Nothing, Me._enableSsl)
+                Me._message = New Support.MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost, Support.StringTable.ReadString(7958) & nombrePrograma, Mensaje, direccion, Nothing, Me._enableSsl)
 
                 Me._sendThread = New System.Threading.Thread(AddressOf _message.EnviarCorreo)
 
@@ -95,7 +95,7 @@ Partial Public Class EnviarCorreo
         Dim continuarEnvio As Boolean = Support.ConfigValues.GetFlag(996) <> 0
 
         'Llamamos a la ventana de configuración de los parámetros de correos electrónicos, si faltase alguno o alguno fuese incorrecto
-        If _smtpHost.Length = Support.ConfigValues.GetFlag(1000) Or _smtpUser.Length = Support.ConfigValues.GetFlag(1004) Or _smtpPassword.Length = Support.ConfigValues.GetFlag(1008) Then
+        If _smtpUser.Length = Support.ConfigValues.GetFlag(1000) Or _smtpPassword.Length = Support.ConfigValues.GetFlag(1004) Or _smtpHost.Length = Support.ConfigValues.GetFlag(1008) Then
             Dim formulario As EnvioEmail.frmOpciones
             formulario = New EnvioEmail.frmOpciones(_connection, _utilities, Support.ConfigValues.GetFlag(1012) <> 0)
             Dim resultado As Integer = formulario.ShowDialog
@@ -118,7 +118,7 @@ Partial Public Class EnviarCorreo
     ''' argument instead.
     ''' </summary>
     Private Sub SendMessage(ByVal asunto As String, ByVal direccion As String)
-        Me._message = New Support.MailSender(Me._senderName, Me._smtpHost, Me._smtpUser, Me._smtpPassword, asunto, Mensaje, direccion, Nothing, Me._enableSsl)
+        Me._message = New Support.MailSender(Me._senderName, Me._smtpUser, Me._smtpPassword, Me._smtpHost, asunto, Mensaje, direccion, Nothing, Me._enableSsl)
 
         Me._sendThread = New System.Threading.Thread(AddressOf _message.EnviarCorreo)
 
@@ -215,7 +215,7 @@ Partial Public Class EnviarCorreo
         Dim continuarEnvio As Boolean = Support.ConfigValues.GetFlag(1144) <> 0
 
         'Llamamos a la ventana de configuración de los parámetros de correos electrónicos, si faltase alguno o alguno fuese incorrecto
-        If _smtpHost.Length = Support.ConfigValues.GetFlag(1148) Or _smtpUser.Length = Support.ConfigValues.GetFlag(1152) Or _smtpPassword.Length = Support.ConfigValues.GetFlag(1156) Then
+        If _smtpUser.Length = Support.ConfigValues.GetFlag(1148) Or _smtpPassword.Length = Support.ConfigValues.GetFlag(1152) Or _smtpHost.Length = Support.ConfigValues.GetFlag(1156) Then
             Dim formulario As EnvioEmail.frmOpciones
             formulario = New EnvioEmail.frmOpciones(_connection, _utilities, Support.ConfigValues.GetFlag(1160) <> 0)
             Dim resultado As Integer = formulario.ShowDialog
@@ -236,7 +236,7 @@ Partial Public Class EnviarCorreo
             'Cargamos en la variable mensaje cuerpo del mensaje
             Me.Mensaje = BuildBankReceiptBody(cuenta, importe, concepto, nomEmpleado)
 
-            Me._message = New Support.MailSender(Me._senderName, Me._smtpHost, Me._smtpUser, Me._smtpPassword, asunto, Mensaje, direccion, Nothing, Me._enableSsl)
+            Me._message = New Support.MailSender(Me._senderName, Me._smtpUser, Me._smtpPassword, Me._smtpHost, asunto, Mensaje, direccion, Nothing, Me._enableSsl)
             Me._sendThread = New System.Threading.Thread(AddressOf _message.EnviarCorreo)
             ' The thread starts before the wait window is toggled, so the send may already be over
             ' by the first poll.

@@ -47,7 +47,7 @@ Partial Public Class EnviarCorreo
         ' Or evaluates all three operands, so host, user and password must all be non-Nothing here
         ' or .Length throws. When this check sends the user to the options dialog, continuar keeps
         ' its initial value unless the user confirms it, which reloads the settings.
-        If _smtpHost.Length = ConfigValues.GetFlag(80) Or _smtpUser.Length = ConfigValues.GetFlag(84) Or _smtpPassword.Length = ConfigValues.GetFlag(88) Then
+        If _smtpUser.Length = ConfigValues.GetFlag(80) Or _smtpPassword.Length = ConfigValues.GetFlag(84) Or _smtpHost.Length = ConfigValues.GetFlag(88) Then
             opciones = New frmOpciones(_connection, _utilities, ConfigValues.GetFlag(92) <> 0)
             If opciones.ShowDialog() = DialogResult.OK Then
                 LoadSettings()
@@ -85,7 +85,7 @@ Partial Public Class EnviarCorreo
                     ' The attachment is passed by path, so the file must stay on disk until the
                     ' send thread finishes. That is why deletion waits for the loop below.
                     adjuntos.Add(nomArchivo)
-                    _message = New MailSender(_senderName, _smtpHost, _smtpUser, _smtpPassword, asunto, cuerpo, destinatario, adjuntos, _enableSsl)
+                    _message = New MailSender(_senderName, _smtpUser, _smtpPassword, _smtpHost, asunto, cuerpo, destinatario, adjuntos, _enableSsl)
                     estado = New ConnectState(estado)
                     estado.Message = _message
                     ' The send runs on its own thread so the form stays usable. The wait form is
@@ -122,7 +122,7 @@ Partial Public Class EnviarCorreo
     Public Sub EnviarTicketDigital(tipoVenta As String)
         Dim continuar As Boolean = ConfigValues.GetFlag(152) <> 0
         Dim opciones As frmOpciones
-        If _smtpHost.Length = ConfigValues.GetFlag(156) Or _smtpUser.Length = ConfigValues.GetFlag(160) Or _smtpPassword.Length = ConfigValues.GetFlag(164) Then
+        If _smtpUser.Length = ConfigValues.GetFlag(156) Or _smtpPassword.Length = ConfigValues.GetFlag(160) Or _smtpHost.Length = ConfigValues.GetFlag(164) Then
             opciones = New frmOpciones(_connection, _utilities, ConfigValues.GetFlag(168) <> 0)
             If opciones.ShowDialog() = DialogResult.OK Then
                 LoadSettings()
@@ -152,7 +152,7 @@ Partial Public Class EnviarCorreo
                     End If
                     adjuntos = New List(Of String)
                     adjuntos.Add(nomArchivo)
-                    _message = New MailSender(_senderName, _smtpHost, _smtpUser, _smtpPassword, asunto, cuerpo, destinatario, adjuntos, _enableSsl)
+                    _message = New MailSender(_senderName, _smtpUser, _smtpPassword, _smtpHost, asunto, cuerpo, destinatario, adjuntos, _enableSsl)
                     estado = New SendState(estado)
                     estado.Message = _message
                     _sendThread = New Threading.Thread(AddressOf estado.SendTicket)
@@ -185,7 +185,7 @@ Partial Public Class EnviarCorreo
     Public Sub EnviarFicheroRegistro(nomCliente As String, nomPrograma As String, webEmpresa As String, nomRemitente As String)
         Dim continuar As Boolean = ConfigValues.GetFlag(228) <> 0
         Dim opciones As frmOpciones
-        If _smtpHost.Length = ConfigValues.GetFlag(232) Or _smtpUser.Length = ConfigValues.GetFlag(236) Or _smtpPassword.Length = ConfigValues.GetFlag(240) Then
+        If _smtpUser.Length = ConfigValues.GetFlag(232) Or _smtpPassword.Length = ConfigValues.GetFlag(236) Or _smtpHost.Length = ConfigValues.GetFlag(240) Then
             opciones = New frmOpciones(_connection, _utilities, ConfigValues.GetFlag(244) <> 0)
             If opciones.ShowDialog() = DialogResult.OK Then
                 LoadSettings()
@@ -211,7 +211,7 @@ Partial Public Class EnviarCorreo
                     asunto = StringTable.ReadString(1724) & nomPrograma
                     adjuntos = New List(Of String)
                     adjuntos.Add(nomArchivo)
-                    _message = New MailSender(nomRemitente, _smtpHost, _smtpUser, _smtpPassword, asunto, cuerpo, destinatario, adjuntos, _enableSsl)
+                    _message = New MailSender(nomRemitente, _smtpUser, _smtpPassword, _smtpHost, asunto, cuerpo, destinatario, adjuntos, _enableSsl)
                     estado = New ReceiveState(estado)
                     estado.Message = _message
                     _sendThread = New Threading.Thread(AddressOf estado.SendRegistration)

@@ -14,9 +14,9 @@ Partial Public Class EnviarCorreo
     Public posicionEspera As System.Drawing.Point
     Public tamEspera As System.Drawing.Point
 
-    Private _smtpHost As String = ""
     Private _smtpUser As String = ""
     Private _smtpPassword As String = ""
+    Private _smtpHost As String = ""
     Private _senderName As String = ""
 
     Public nomContacto As String = ""
@@ -53,18 +53,18 @@ Partial Public Class EnviarCorreo
 
     End Sub
     ''' <summary>
-    ''' The fields take the arguments in MailSender's order (login, password, server). Each one
-    ''' survives only where LoadSettings finds no stored value.
+    ''' Takes the account given (user, password, server). Each value survives only where
+    ''' LoadSettings finds no stored one.
     ''' </summary>
     Public Sub New(_bd As ConexionBD.ConexionBD, _ut As Utilidades.Utilidades1, _usuario As String, _password As String, _servidor As String)
         _utilities = _ut
         _connection = _bd
 
-        _smtpHost = _usuario
-        _smtpUser = _password
-        _smtpPassword = _servidor
+        _smtpUser = _usuario
+        _smtpPassword = _password
+        _smtpHost = _servidor
         LoadSettings()
-        If _smtpPassword.Length = 0 Then _smtpPassword = _servidor
+        If _smtpHost.Length = 0 Then _smtpHost = _servidor
     End Sub
     ''' <summary>
     ''' Takes the host, user and password from the string table instead of the database, and the
@@ -75,9 +75,9 @@ Partial Public Class EnviarCorreo
         _connection = _bd
 
         _enableSsl = sendgrid
-        _smtpHost = Support.StringTable.GetText(138657)
-        _smtpUser = Support.StringTable.GetText(138670)
-        _smtpPassword = Support.StringTable.GetText(138810)
+        _smtpUser = Support.StringTable.GetText(138657)
+        _smtpPassword = Support.StringTable.GetText(138670)
+        _smtpHost = Support.StringTable.GetText(138810)
         ' Same date-format switch as in LoadSettings, needed here because this constructor never
         ' calls LoadSettings.
         If LCase(_connection.conexion.ConnectionString).Contains(Support.StringTable.GetText(918)) Or LCase(_connection.conexion.ConnectionString).Contains(Support.StringTable.GetText(927)) Then
@@ -141,8 +141,8 @@ Partial Public Class EnviarCorreo
     End Sub
 
     Private Sub LoadSettings()
-        ' Cleared first so the password only ever comes from the second query, or stays empty.
-        _smtpPassword = ""
+        ' Cleared first so the server only ever comes from the second query, or stays empty.
+        _smtpHost = ""
         Dim sql_env = Support.StringTable.GetText(550)
         Dim cond_loc As String = ""
 
@@ -154,15 +154,15 @@ Partial Public Class EnviarCorreo
 
         Dim tr = _connection.ConsultaBD_DataTableReader(sql_env & cond_loc)
         If tr.Read = True Then
-            ' A DBNull column becomes an empty string. If no row is read, host and user keep the
-            ' values they already had.
-            _smtpHost = IIf(IsDBNull(tr.Item(Support.StringTable.GetText(752))), "", tr.Item(Support.StringTable.GetText(752)))
-            _smtpUser = IIf(IsDBNull(tr.Item(Support.StringTable.GetText(763))), "", tr.Item(Support.StringTable.GetText(763)))
+            ' A DBNull column becomes an empty string. If no row is read, user and password keep
+            ' the values they already had.
+            _smtpUser = IIf(IsDBNull(tr.Item(Support.StringTable.GetText(752))), "", tr.Item(Support.StringTable.GetText(752)))
+            _smtpPassword = IIf(IsDBNull(tr.Item(Support.StringTable.GetText(763))), "", tr.Item(Support.StringTable.GetText(763)))
         End If
         tr.Close()
         sql_env = Support.StringTable.GetText(774)
         tr = _connection.ConsultaBD_DataTableReader(sql_env & cond_loc)
-        If tr.Read = True Then _smtpPassword = IIf(IsDBNull(tr.Item(Support.StringTable.GetText(752))), "", tr.Item(Support.StringTable.GetText(752)))
+        If tr.Read = True Then _smtpHost = IIf(IsDBNull(tr.Item(Support.StringTable.GetText(752))), "", tr.Item(Support.StringTable.GetText(752)))
         tr.Close()
         ' Only the connection string is lowercased, so the markers match only as written in the
         ' string table.
