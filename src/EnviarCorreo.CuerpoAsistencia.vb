@@ -2,15 +2,15 @@ Imports Support
 
 Partial Public Class EnviarCorreo
 
-        Private Function BuildPayload(ByVal pDescripTrabajoHecho As String, pDescripTrabajoACobrar As String, pCorreoORechazo As String) As String
+        Private Function BuildPayload(ByVal pregunta As String, respuesta As String, firma As String) As String
             Dim texto As String = ""
 
-            ' Calling Replace on Nothing throws, so both descriptions must be set by the caller.
+            ' Calling Replace on Nothing throws, so the question and the answer must be set.
             ' The parameters are ByVal, so the caller's strings stay unchanged.
-            pDescripTrabajoHecho = pDescripTrabajoHecho.Replace(StringTable.ReadString(8017), StringTable.ReadString(8022))
-            pDescripTrabajoACobrar = pDescripTrabajoACobrar.Replace(StringTable.ReadString(8017), StringTable.ReadString(8022))
-            ' This second replacement applies only to the charged-work text.
-            pDescripTrabajoACobrar = pDescripTrabajoACobrar.Replace(StringTable.ReadString(37626), StringTable.ReadString(37629))
+            pregunta = pregunta.Replace(StringTable.ReadString(8017), StringTable.ReadString(8022))
+            respuesta = respuesta.Replace(StringTable.ReadString(8017), StringTable.ReadString(8022))
+            ' This second replacement applies only to the answer.
+            respuesta = respuesta.Replace(StringTable.ReadString(37626), StringTable.ReadString(37629))
 
             ' Each slot index from ConfigValues must fall inside the size read from flag 1716, or
             ' the assignment throws.
@@ -33,15 +33,15 @@ Partial Public Class EnviarCorreo
             ' String.Concat treats Nothing elements as empty, so an unset field adds nothing.
             Dim cabeceraDinamica As String = String.Concat(arrayCorreo)
 
-            ' A header built from the fields above survives only when pCorreoORechazo matches none
+            ' A header built from the fields above survives only when firma matches none
             ' of the cases below. Each known value, including "", replaces it with fixed text.
-            If pCorreoORechazo = StringTable.ReadString(37995) Then
+            If firma = StringTable.ReadString(37995) Then
                 cabeceraDinamica = StringTable.ReadString(38030)
-            ElseIf pCorreoORechazo = StringTable.ReadString(2507) Then
+            ElseIf firma = StringTable.ReadString(2507) Then
                 cabeceraDinamica = StringTable.ReadString(39296)
-            ElseIf pCorreoORechazo = StringTable.ReadString(2572) Then
+            ElseIf firma = StringTable.ReadString(2572) Then
                 cabeceraDinamica = StringTable.ReadString(40562)
-            ElseIf pCorreoORechazo = "" Then
+            ElseIf firma = "" Then
                 cabeceraDinamica = ""
             End If
 
@@ -51,11 +51,11 @@ Partial Public Class EnviarCorreo
             Dim arrayMensaje() As String = StringArrayFactory.Create(ConfigValues.GetFlag(1812))
             arrayMensaje(ConfigValues.GetFlag(1816)) = texto
             arrayMensaje(ConfigValues.GetFlag(1820)) = StringTable.ReadString(53117)
-            arrayMensaje(ConfigValues.GetFlag(1824)) = pDescripTrabajoHecho
+            arrayMensaje(ConfigValues.GetFlag(1824)) = pregunta
             arrayMensaje(ConfigValues.GetFlag(1828)) = StringTable.ReadString(56151)
-            arrayMensaje(ConfigValues.GetFlag(1832)) = pDescripTrabajoACobrar
+            arrayMensaje(ConfigValues.GetFlag(1832)) = respuesta
             arrayMensaje(ConfigValues.GetFlag(1836)) = StringTable.ReadString(57313)
-            ' The closing text picked from pCorreoORechazo goes after the charged work.
+            ' The closing text picked from firma goes after the answer.
             arrayMensaje(ConfigValues.GetFlag(1840)) = cabeceraDinamica
             arrayMensaje(ConfigValues.GetFlag(1844)) = StringTable.ReadString(57681)
 

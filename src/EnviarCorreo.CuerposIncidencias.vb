@@ -9,21 +9,21 @@ Partial Public Class EnviarCorreo
     ''' Each placeholder string is spliced into the markup as given, and cuerpo must not be Nothing
     ''' because Replace is called on it.
     ''' </summary>
-    Private Function BuildHtmlMessage(ByVal cuerpo As String, ByVal email As String, ByVal dir_correo As String, ByVal cliente As String, ByVal tipo_correo As String) As String
+    Private Function BuildHtmlMessage(ByVal cuerpo As String, ByVal idIncidencia As String, ByVal nomCliente As String, ByVal numCliente As String, ByVal tipoCliente As String) As String
         Dim cad As String = ""
         cuerpo = cuerpo.Replace(StringTable.ReadString(8017), StringTable.ReadString(62219))
         Dim saludo As String = _senderName
-        ' The first match wins, and the test is case-insensitive only because tipo_correo is
+        ' The first match wins, and the test is case-insensitive only because tipoCliente is
         ' upper-cased. If neither matches, saludo stays as _senderName.
-        If UCase(tipo_correo).Contains(StringTable.ReadString(69847)) Then saludo = StringTable.ReadString(2603) Else If UCase(tipo_correo).Contains(StringTable.ReadString(69858)) Then saludo = StringTable.ReadString(69865)
-        ' Both saludo and email appear twice in the result, so each value must suit every position
-        ' it fills.
-        cad = StringTable.ReadString(69880) & dir_correo &
+        If UCase(tipoCliente).Contains(StringTable.ReadString(69847)) Then saludo = StringTable.ReadString(2603) Else If UCase(tipoCliente).Contains(StringTable.ReadString(69858)) Then saludo = StringTable.ReadString(69865)
+        ' Both saludo and idIncidencia appear twice in the result, so each value must suit every
+        ' position it fills.
+        cad = StringTable.ReadString(69880) & nomCliente &
               StringTable.ReadString(70746) & saludo &
-              StringTable.ReadString(70976) & email &
-              StringTable.ReadString(71124) & cliente &
-              StringTable.ReadString(71860) & email &
-              StringTable.ReadString(72184) & tipo_correo &
+              StringTable.ReadString(70976) & idIncidencia &
+              StringTable.ReadString(71124) & numCliente &
+              StringTable.ReadString(71860) & idIncidencia &
+              StringTable.ReadString(72184) & tipoCliente &
               StringTable.ReadString(72498) & cuerpo &
               StringTable.ReadString(72852) & saludo &
               StringTable.ReadString(74072)
@@ -45,30 +45,30 @@ Partial Public Class EnviarCorreo
     ''' Shares its tail fragments with BuildSimpleMessage, so editing a shared StringTable entry
     ''' changes both messages.
     ''' </summary>
-    Private Function BuildTextMessage(ByVal cuerpo As String, ByVal email As String, ByVal femi As String, ByVal cliente As String, ByVal tipo_correo As String) As String
+    Private Function BuildTextMessage(ByVal cuerpo As String, ByVal idIncidencia As String, ByVal nomCliente As String, ByVal numCliente As String, ByVal tipoCliente As String) As String
         Dim cad As String = ""
         cuerpo = cuerpo.Replace(StringTable.ReadString(8017), StringTable.ReadString(62219))
-        cad = StringTable.ReadString(77935) & femi &
-              StringTable.ReadString(78791) & email &
+        cad = StringTable.ReadString(77935) & nomCliente &
+              StringTable.ReadString(78791) & idIncidencia &
               StringTable.ReadString(78949) & _senderName &
-              StringTable.ReadString(79103) & cliente &
-              StringTable.ReadString(79735) & email &
-              StringTable.ReadString(80101) & tipo_correo &
+              StringTable.ReadString(79103) & numCliente &
+              StringTable.ReadString(79735) & idIncidencia &
+              StringTable.ReadString(80101) & tipoCliente &
               StringTable.ReadString(80457) & cuerpo &
               StringTable.ReadString(72852) & _senderName &
               StringTable.ReadString(80853) & GetSignature() &
               StringTable.ReadString(7752) & StringTable.ReadString(7779) & StringTable.ReadString(7794)
         Return cad
     End Function
-    Private Function BuildSimpleMessage(ByVal cuerpo As String, ByVal email As String, ByVal femi As String, ByVal cliente As String, ByVal tipo_correo As String) As String
+    Private Function BuildSimpleMessage(ByVal cuerpo As String, ByVal idIncidencia As String, ByVal nomCliente As String, ByVal numCliente As String, ByVal tipoCliente As String) As String
         Dim cad As String = ""
         cuerpo = cuerpo.Replace(StringTable.ReadString(8017), StringTable.ReadString(62219))
-        cad = StringTable.ReadString(80922) & femi &
-              StringTable.ReadString(78791) & email &
+        cad = StringTable.ReadString(80922) & nomCliente &
+              StringTable.ReadString(78791) & idIncidencia &
               StringTable.ReadString(81772) & _senderName &
-              StringTable.ReadString(79103) & cliente &
-              StringTable.ReadString(79735) & email &
-              StringTable.ReadString(80101) & tipo_correo &
+              StringTable.ReadString(79103) & numCliente &
+              StringTable.ReadString(79735) & idIncidencia &
+              StringTable.ReadString(80101) & tipoCliente &
               StringTable.ReadString(80457) & cuerpo &
               StringTable.ReadString(81891) & _senderName &
               StringTable.ReadString(80853) & GetSignature() &
@@ -89,37 +89,37 @@ Partial Public Class EnviarCorreo
               GetSignature() & StringTable.ReadString(7752) & StringTable.ReadString(7779) & StringTable.ReadString(7794)
         Return cad
     End Function
-    Private Function BuildRequestPayload(ByVal id As Long, ByVal codigo As String, ByVal nombre As String) As String
+    Private Function BuildRequestPayload(ByVal codPrograma As Long, ByVal nombrePrograma As String, ByVal nombreCliente As String) As String
         ' Must run before BccAddress is built, because that step reads Footnote and Closing.
-        ApplyStateValues(id)
+        ApplyStateValues(codPrograma)
         ' Overwrites the shared BccAddress field on every call, so the field always holds the text
         ' from the most recent payload.
-        BccAddress = StringTable.ReadString(83143) & codigo &
-                     StringTable.ReadString(83317) & nombre &
+        BccAddress = StringTable.ReadString(83143) & nombrePrograma &
+                     StringTable.ReadString(83317) & nombreCliente &
                      StringTable.ReadString(83334) & Footnote &
                      StringTable.ReadString(83353) & Closing
         Dim cad As String = ""
-        cad = StringTable.ReadString(83380) & codigo &
-              StringTable.ReadString(83920) & nombre &
-              StringTable.ReadString(84230) & codigo &
+        cad = StringTable.ReadString(83380) & nombrePrograma &
+              StringTable.ReadString(83920) & nombreCliente &
+              StringTable.ReadString(84230) & nombrePrograma &
               StringTable.ReadString(84452) & BccAddress &
               StringTable.ReadString(84656) & GetSignature() &
               StringTable.ReadString(7752) & StringTable.ReadString(7779) & StringTable.ReadString(7794)
         Return cad
     End Function
-    Private Function BuildDetailedPayload(ByVal id As Long, ByVal codigo As String, ByVal nombre As String, ByVal detalle1 As String, ByVal detalle2 As String, ByVal cuerpo As String) As String
+    Private Function BuildDetailedPayload(ByVal codPrograma As Long, ByVal nombrePrograma As String, ByVal nombreCliente As String, ByVal descripcion As String, ByVal enlace As String, ByVal pregunta As String) As String
         ' Must run before BccAddress is built, because that step reads Footnote.
-        ApplyStateValues(id)
-        BccAddress = StringTable.ReadString(84781) & codigo &
-                     StringTable.ReadString(83317) & nombre &
+        ApplyStateValues(codPrograma)
+        BccAddress = StringTable.ReadString(84781) & nombrePrograma &
+                     StringTable.ReadString(83317) & nombreCliente &
                      StringTable.ReadString(83334) & Footnote &
-                     StringTable.ReadString(84927) & detalle1 &
-                     StringTable.ReadString(84954) & detalle2 &
-                     StringTable.ReadString(84971) & cuerpo
+                     StringTable.ReadString(84927) & descripcion &
+                     StringTable.ReadString(84954) & enlace &
+                     StringTable.ReadString(84971) & pregunta
         Dim cad As String = ""
-        cad = StringTable.ReadString(84992) & codigo &
-              StringTable.ReadString(83920) & nombre &
-              StringTable.ReadString(85516) & codigo &
+        cad = StringTable.ReadString(84992) & nombrePrograma &
+              StringTable.ReadString(83920) & nombreCliente &
+              StringTable.ReadString(85516) & nombrePrograma &
               StringTable.ReadString(84452) & BccAddress &
               StringTable.ReadString(84656) & GetSignature() &
               StringTable.ReadString(7752) & StringTable.ReadString(7779) & StringTable.ReadString(7794)

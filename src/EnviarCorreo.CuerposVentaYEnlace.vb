@@ -104,14 +104,14 @@ Partial Public Class EnviarCorreo
         Return codHTML
     End Function
 
-    Private Function BuildRecipientMessage(ByVal titulo As String, ByVal mensaje As String, ByVal tipoMensaje As String) As String
+    Private Function BuildRecipientMessage(ByVal pregunta As String, ByVal respuesta As String, ByVal firma As String) As String
         Dim codHTML As String = ""
 
-        ' titulo and mensaje must not be Nothing, because Replace is called on them. Both are
+        ' pregunta and respuesta must not be Nothing, because Replace is called on them. Both are
         ' ByVal, so the caller's strings stay unchanged.
-        titulo = titulo.Replace(StringTable.ReadString(8017), StringTable.ReadString(8022))
-        mensaje = mensaje.Replace(StringTable.ReadString(8017), StringTable.ReadString(8022))
-        mensaje = mensaje.Replace(StringTable.ReadString(37626), StringTable.ReadString(37629))
+        pregunta = pregunta.Replace(StringTable.ReadString(8017), StringTable.ReadString(8022))
+        respuesta = respuesta.Replace(StringTable.ReadString(8017), StringTable.ReadString(8022))
+        respuesta = respuesta.Replace(StringTable.ReadString(37626), StringTable.ReadString(37629))
 
         Dim complemento As String = StringTable.ReadString(37642) & _senderName & StringTable.ReadString(11917) & BodyText &
             StringTable.ReadString(12295) & Signature & StringTable.ReadString(1608) & Attachment &
@@ -120,18 +120,18 @@ Partial Public Class EnviarCorreo
 
         ' A type matching none of these keeps the default section built above. Nothing compares
         ' equal to "" here, so it also drops the section.
-        If tipoMensaje = StringTable.ReadString(37995) Then
+        If firma = StringTable.ReadString(37995) Then
             complemento = StringTable.ReadString(38030)
-        ElseIf tipoMensaje = StringTable.ReadString(2507) Then
+        ElseIf firma = StringTable.ReadString(2507) Then
             complemento = StringTable.ReadString(39296)
-        ElseIf tipoMensaje = StringTable.ReadString(2572) Then
+        ElseIf firma = StringTable.ReadString(2572) Then
             complemento = StringTable.ReadString(40562)
-        ElseIf tipoMensaje = "" Then
+        ElseIf firma = "" Then
             complemento = ""
         End If
 
-        codHTML = StringTable.ReadString(41824) & titulo & StringTable.ReadString(44026) & mensaje &
-            StringTable.ReadString(45796) & mensaje & StringTable.ReadString(45801) & complemento &
+        codHTML = StringTable.ReadString(41824) & pregunta & StringTable.ReadString(44026) & respuesta &
+            StringTable.ReadString(45796) & respuesta & StringTable.ReadString(45801) & complemento &
             StringTable.ReadString(46179)
 
         Return codHTML

@@ -2,15 +2,15 @@ Imports Support
 
 Partial Public Class EnviarCorreo
 
-    Private Function BuildEmailBody(ByVal codEmpleado As Long, ByVal emailDestino As String, ByVal nombreEmpleado As String) As String
+    Private Function BuildEmailBody(ByVal codPrograma As Long, ByVal nombrePrograma As String, ByVal nombreCliente As String) As String
         ' Kept before the body is built so any state it applies is current when Greeting is read.
-        ApplyStateValues(codEmpleado)
+        ApplyStateValues(codPrograma)
 
-        Dim mensajeError As String = ""
+        Dim mensaje As String = ""
 
-        mensajeError = StringTable.GetText(120629) & emailDestino & StringTable.GetText(121189) & nombreEmpleado & StringTable.GetText(121505) & emailDestino & StringTable.GetText(121707) & Greeting & StringTable.GetText(84656) & GetSignature() & StringTable.GetText(7752) & StringTable.GetText(7779) & StringTable.GetText(7794)
+        mensaje = StringTable.GetText(120629) & nombrePrograma & StringTable.GetText(121189) & nombreCliente & StringTable.GetText(121505) & nombrePrograma & StringTable.GetText(121707) & Greeting & StringTable.GetText(84656) & GetSignature() & StringTable.GetText(7752) & StringTable.GetText(7779) & StringTable.GetText(7794)
 
-        Return mensajeError
+        Return mensaje
     End Function
 
     Private Function GetSignature() As Object
@@ -46,11 +46,11 @@ Partial Public Class EnviarCorreo
         Return doble_aux
     End Function
 
-    Private Function BuildRecipientEmailBody(ByVal nombreDestinatario As String, ByVal valor As String, ByVal detalle As String) As String
+    Private Function BuildRecipientEmailBody(ByVal nomCliente As String, ByVal nomPrograma As String, ByVal webEmpresa As String) As String
         Dim mensaje As String = ""
 
         ' This body ends with the same signature and closing texts as the employee notice.
-        mensaje = StringTable.GetText(126087) & nombreDestinatario & StringTable.GetText(126957) & valor & StringTable.GetText(127199) & valor & StringTable.GetText(127365) & LookupDisplayName(valor) & StringTable.GetText(128267) & detalle & StringTable.GetText(93150) & GetSignature() & StringTable.GetText(7752) & StringTable.GetText(7779) & StringTable.GetText(7794)
+        mensaje = StringTable.GetText(126087) & nomCliente & StringTable.GetText(126957) & nomPrograma & StringTable.GetText(127199) & nomPrograma & StringTable.GetText(127365) & LookupDisplayName(nomPrograma) & StringTable.GetText(128267) & webEmpresa & StringTable.GetText(93150) & GetSignature() & StringTable.GetText(7752) & StringTable.GetText(7779) & StringTable.GetText(7794)
 
         Return mensaje
     End Function

@@ -7,7 +7,7 @@ Partial Public Class EnviarCorreo
     ''' Builds the body from stored text pieces and the caller's values, which go in unchanged, so
     ''' they must already be valid HTML fragments.
     ''' </summary>
-    Private Function ComposeMail(ByVal cTactil As String, ByVal cCamposAviso As String, ByVal cCamposRellenosAviso As String, ByVal cFirma As String) As String
+    Private Function ComposeMail(ByVal nombreCliente As String, ByVal numRegistro As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
 
         Dim c As String = ""
 
@@ -18,18 +18,18 @@ Partial Public Class EnviarCorreo
         Dim aTrozos() As String = Support.StringArrayFactory.CreateArray(Support.ConfigValues.GetFlag(2764))
 
         aTrozos(Support.ConfigValues.GetFlag(2768)) = Support.StringTable.GetText(126087)
-        aTrozos(Support.ConfigValues.GetFlag(2772)) = cTactil
+        aTrozos(Support.ConfigValues.GetFlag(2772)) = nombreCliente
         aTrozos(Support.ConfigValues.GetFlag(2776)) = Support.StringTable.GetText(130581)
-        aTrozos(Support.ConfigValues.GetFlag(2780)) = cCamposRellenosAviso
+        aTrozos(Support.ConfigValues.GetFlag(2780)) = nombrePrograma
         aTrozos(Support.ConfigValues.GetFlag(2784)) = Support.StringTable.GetText(130805)
-        aTrozos(Support.ConfigValues.GetFlag(2788)) = cCamposAviso
+        aTrozos(Support.ConfigValues.GetFlag(2788)) = numRegistro
         aTrozos(Support.ConfigValues.GetFlag(2792)) = Support.StringTable.GetText(131149)
-        ' The filled-in fields and the notice fields each appear twice in this body.
-        aTrozos(Support.ConfigValues.GetFlag(2796)) = cCamposRellenosAviso
+        ' The program name and the registration number each appear twice in this body.
+        aTrozos(Support.ConfigValues.GetFlag(2796)) = nombrePrograma
         aTrozos(Support.ConfigValues.GetFlag(2800)) = Support.StringTable.GetText(131335)
-        aTrozos(Support.ConfigValues.GetFlag(2804)) = cCamposAviso
+        aTrozos(Support.ConfigValues.GetFlag(2804)) = numRegistro
         aTrozos(Support.ConfigValues.GetFlag(2808)) = Support.StringTable.GetText(132941)
-        aTrozos(Support.ConfigValues.GetFlag(2812)) = cFirma
+        aTrozos(Support.ConfigValues.GetFlag(2812)) = webEmpresa
         aTrozos(Support.ConfigValues.GetFlag(2816)) = Support.StringTable.GetText(93150)
 
         ' The signature and the three stored footer pieces always come after the array pieces, in
@@ -40,18 +40,18 @@ Partial Public Class EnviarCorreo
 
     End Function
 
-    Private Function ComposeMailAlternate(ByVal cTactil As String, ByVal cCamposAviso As String, ByVal cCamposRellenosAviso As String, ByVal cFirma As String) As String
+    Private Function ComposeMailAlternate(ByVal nombreCliente As String, ByVal numRegistro As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
 
         Dim c As String = ""
 
         Dim aTrozos() As String = Support.StringArrayFactory.CreateArray(Support.ConfigValues.GetFlag(2820))
 
         aTrozos(Support.ConfigValues.GetFlag(2824)) = Support.StringTable.GetText(126087)
-        aTrozos(Support.ConfigValues.GetFlag(2828)) = cTactil
+        aTrozos(Support.ConfigValues.GetFlag(2828)) = nombreCliente
         aTrozos(Support.ConfigValues.GetFlag(2832)) = Support.StringTable.GetText(133887)
-        aTrozos(Support.ConfigValues.GetFlag(2836)) = cCamposRellenosAviso
+        aTrozos(Support.ConfigValues.GetFlag(2836)) = nombrePrograma
         aTrozos(Support.ConfigValues.GetFlag(2840)) = Support.StringTable.GetText(134351)
-        aTrozos(Support.ConfigValues.GetFlag(2844)) = cFirma
+        aTrozos(Support.ConfigValues.GetFlag(2844)) = webEmpresa
         aTrozos(Support.ConfigValues.GetFlag(2848)) = Support.StringTable.GetText(93150)
 
         c = String.Concat(aTrozos) & GetSignature() & Support.StringTable.GetText(7752) & Support.StringTable.GetText(7779) & Support.StringTable.GetText(7794)
@@ -60,24 +60,24 @@ Partial Public Class EnviarCorreo
 
     End Function
 
-    Private Function ComposeFieldEntry(ByVal cClaseIncidencia As String, ByVal cCodigo As String, ByVal cCamposAviso As String, ByVal cFirma As String) As String
+    Private Function ComposeFieldEntry(ByVal nombreCliente As String, ByVal programa As String, ByVal numPromocion As String, ByVal webEmpresa As String) As String
 
-        ' cCodigo must not be Nothing. The stored prefix is added only when its length exceeds the
+        ' programa must not be Nothing. The stored prefix is added only when its length exceeds the
         ' configured limit.
-        If cCodigo.Length > Support.ConfigValues.GetFlag(2852) Then cCodigo = Support.StringTable.GetText(135489) & cCodigo
+        If programa.Length > Support.ConfigValues.GetFlag(2852) Then programa = Support.StringTable.GetText(135489) & programa
 
         Dim c As String = ""
 
         Dim aTrozos() As String = Support.StringArrayFactory.CreateArray(Support.ConfigValues.GetFlag(2856))
 
         aTrozos(Support.ConfigValues.GetFlag(2860)) = Support.StringTable.GetText(135530)
-        aTrozos(Support.ConfigValues.GetFlag(2864)) = cCodigo
+        aTrozos(Support.ConfigValues.GetFlag(2864)) = programa
         aTrozos(Support.ConfigValues.GetFlag(2868)) = Support.StringTable.GetText(136062)
-        aTrozos(Support.ConfigValues.GetFlag(2872)) = cClaseIncidencia
+        aTrozos(Support.ConfigValues.GetFlag(2872)) = nombreCliente
         aTrozos(Support.ConfigValues.GetFlag(2876)) = Support.StringTable.GetText(136360)
-        aTrozos(Support.ConfigValues.GetFlag(2880)) = cCamposAviso
+        aTrozos(Support.ConfigValues.GetFlag(2880)) = numPromocion
         aTrozos(Support.ConfigValues.GetFlag(2884)) = Support.StringTable.GetText(136936)
-        aTrozos(Support.ConfigValues.GetFlag(2888)) = cFirma
+        aTrozos(Support.ConfigValues.GetFlag(2888)) = webEmpresa
         aTrozos(Support.ConfigValues.GetFlag(2892)) = Support.StringTable.GetText(93150)
 
         c = String.Concat(aTrozos) & GetSignature() & Support.StringTable.GetText(7752) & Support.StringTable.GetText(7779) & Support.StringTable.GetText(7794)

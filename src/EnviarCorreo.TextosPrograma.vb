@@ -3,19 +3,18 @@ Imports Support
 Partial Public Class EnviarCorreo
 
     ''' <summary>
-    ''' Sets the greeting, closing and footnote texts for one notification code. Codes outside the
+    ''' Sets the greeting, closing and footnote texts for one program code. Codes outside the
     ''' configured range, offset 10, and offsets with no case all leave the three fields unchanged.
     ''' </summary>
-    Private Sub ApplyStateValues(ByVal code As Long)
-        Dim value As Long = code
+    Private Sub ApplyStateValues(ByVal codPrograma As Long)
         ' The code is turned into an offset from a configured base, so the cases below are
         ' relative and do not depend on the absolute code values. For example, with a base of
         ' 1000, code 1049 gives offset 49 and selects the same texts as code 1000.
-        Dim offset As Long = value - ConfigValues.GetFlag(2428)
+        Dim offset As Long = codPrograma - ConfigValues.GetFlag(2428)
         ' Codes below the base or past the configured upper bound are ignored here rather than
         ' raising an error. A case whose offset is above the bound returned for 2432 can never be
         ' reached.
-        If offset >= 0 AndAlso offset <= CLng(ConfigValues.GetFlag(2432)) Then
+        If offset >= 0 AndAlso offset <= ConfigValues.GetFlag(2432) Then
             ' Each offset appears in only one case, so the order of the cases does not change
             ' which one runs. A duplicated value would be caught by the earlier case only.
             Select Case offset

@@ -1,10 +1,10 @@
 Partial Public Class EnviarCorreo
 
     ''' <summary>
-    ''' Subject, title and content are placed into the HTML as given, without encoding, so any
-    ''' markup in them becomes part of the body.
+    ''' The client, program and web names are placed into the HTML as given, without encoding, so
+    ''' any markup in them becomes part of the body.
     ''' </summary>
-    Private Function BuildPaymentMessage(ByVal c_Asunto As String, ByVal c_Titulo As String, ByVal c_Contenido As String, ByVal DxImporte As Double) As String
+    Private Function BuildPaymentMessage(ByVal nombreCliente As String, ByVal nombrePrograma As String, ByVal webEmpresa As String, ByVal importe As Double) As String
         Dim Plantilla As String = ""
 
         ' The array length and every slot index come from GetFlag. String.Concat joins the slots
@@ -13,22 +13,22 @@ Partial Public Class EnviarCorreo
         Dim partes_Plantilla() As String = Support.StringArrayFactory.Create(Support.ConfigValues.GetFlag(2236))
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2240)) = Support.StringTable.ReadString(85724)
-        partes_Plantilla(Support.ConfigValues.GetFlag(2244)) = c_Asunto
+        partes_Plantilla(Support.ConfigValues.GetFlag(2244)) = nombreCliente
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2248)) = Support.StringTable.ReadString(86610)
 
         ' CStr formats with the current culture and no fixed decimals. The same 1234.5 becomes
         ' "1234.5" or "1234,5" depending on the machine, so format the amount before calling if a
         ' set layout is needed.
-        partes_Plantilla(Support.ConfigValues.GetFlag(2252)) = CStr(DxImporte)
+        partes_Plantilla(Support.ConfigValues.GetFlag(2252)) = CStr(importe)
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2256)) = Support.StringTable.ReadString(88830)
 
-        partes_Plantilla(Support.ConfigValues.GetFlag(2260)) = c_Titulo
+        partes_Plantilla(Support.ConfigValues.GetFlag(2260)) = nombrePrograma
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2264)) = Support.StringTable.ReadString(89162)
 
-        partes_Plantilla(Support.ConfigValues.GetFlag(2268)) = c_Contenido
+        partes_Plantilla(Support.ConfigValues.GetFlag(2268)) = webEmpresa
         partes_Plantilla(Support.ConfigValues.GetFlag(2272)) = Support.StringTable.ReadString(93150)
 
 
@@ -40,28 +40,28 @@ Partial Public Class EnviarCorreo
     End Function
 
     ''' <summary>
-    ''' This follows the payment notice layout; only the three fragments around the amount, title
-    ''' and content differ.
+    ''' This follows the payment notice layout; only the three fragments around the amount, program
+    ''' and web name differ.
     ''' </summary>
-    Private Function BuildPaymentReminderMessage(ByVal c_Asunto As String, ByVal c_Titulo As String, ByVal c_Contenido As String, ByVal DxImporte As Double) As String
+    Private Function BuildPaymentReminderMessage(ByVal nombreCliente As String, ByVal nombrePrograma As String, ByVal webEmpresa As String, ByVal importe As Double) As String
         Dim Plantilla As String = ""
 
         Dim partes_Plantilla() As String = Support.StringArrayFactory.Create(Support.ConfigValues.GetFlag(2276))
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2280)) = Support.StringTable.ReadString(85724)
-        partes_Plantilla(Support.ConfigValues.GetFlag(2284)) = c_Asunto
+        partes_Plantilla(Support.ConfigValues.GetFlag(2284)) = nombreCliente
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2288)) = Support.StringTable.ReadString(93496)
 
-        partes_Plantilla(Support.ConfigValues.GetFlag(2292)) = CStr(DxImporte)
+        partes_Plantilla(Support.ConfigValues.GetFlag(2292)) = CStr(importe)
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2296)) = Support.StringTable.ReadString(95722)
 
-        partes_Plantilla(Support.ConfigValues.GetFlag(2300)) = c_Titulo
+        partes_Plantilla(Support.ConfigValues.GetFlag(2300)) = nombrePrograma
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2304)) = Support.StringTable.ReadString(96052)
 
-        partes_Plantilla(Support.ConfigValues.GetFlag(2308)) = c_Contenido
+        partes_Plantilla(Support.ConfigValues.GetFlag(2308)) = webEmpresa
         partes_Plantilla(Support.ConfigValues.GetFlag(2312)) = Support.StringTable.ReadString(93150)
 
 
@@ -70,21 +70,21 @@ Partial Public Class EnviarCorreo
         Return Plantilla
     End Function
 
-    Private Function BuildNotificationMessage(ByVal c_Asunto As String, ByVal c_Titulo As String, ByVal c_Contenido As String) As String
+    Private Function BuildNotificationMessage(ByVal nombreCliente As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
         Dim Plantilla As String = ""
 
         Dim partes_Plantilla() As String = Support.StringArrayFactory.Create(Support.ConfigValues.GetFlag(2316))
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2320)) = Support.StringTable.ReadString(99738)
-        partes_Plantilla(Support.ConfigValues.GetFlag(2324)) = c_Asunto
+        partes_Plantilla(Support.ConfigValues.GetFlag(2324)) = nombreCliente
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2328)) = Support.StringTable.ReadString(100616)
 
-        partes_Plantilla(Support.ConfigValues.GetFlag(2332)) = c_Titulo
+        partes_Plantilla(Support.ConfigValues.GetFlag(2332)) = nombrePrograma
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2336)) = Support.StringTable.ReadString(101008)
 
-        partes_Plantilla(Support.ConfigValues.GetFlag(2340)) = c_Contenido
+        partes_Plantilla(Support.ConfigValues.GetFlag(2340)) = webEmpresa
         partes_Plantilla(Support.ConfigValues.GetFlag(2344)) = Support.StringTable.ReadString(93150)
 
 
@@ -93,27 +93,27 @@ Partial Public Class EnviarCorreo
         Return Plantilla
     End Function
 
-    Private Function BuildAlertMessage(ByVal c_Asunto As String, ByVal c_Titulo As String, ByVal c_Contenido As String) As String
+    Private Function BuildAlertMessage(ByVal nombreCliente As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
         Dim Plantilla As String = ""
 
         Dim c_Aviso As String = Support.StringTable.ReadString(103742)
-        ' Or does not short-circuit, so both Contains calls always run. A Nothing title or content
-        ' throws here even when the other test has already matched. Either match replaces the
+        ' Or does not short-circuit, so both Contains calls always run. A Nothing program or web
+        ' name throws here even when the other test has already matched. Either match replaces the
         ' default notice text.
-        If c_Titulo.Contains(Support.StringTable.ReadString(104186)) Or c_Contenido.Contains(Support.StringTable.ReadString(104193)) Then c_Aviso = Support.StringTable.ReadString(104200)
+        If nombrePrograma.Contains(Support.StringTable.ReadString(104186)) Or webEmpresa.Contains(Support.StringTable.ReadString(104193)) Then c_Aviso = Support.StringTable.ReadString(104200)
 
         Dim partes_Plantilla() As String = Support.StringArrayFactory.Create(Support.ConfigValues.GetFlag(2348))
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2352)) = Support.StringTable.ReadString(104878)
-        partes_Plantilla(Support.ConfigValues.GetFlag(2356)) = c_Asunto
+        partes_Plantilla(Support.ConfigValues.GetFlag(2356)) = nombreCliente
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2360)) = Support.StringTable.ReadString(105802)
 
-        partes_Plantilla(Support.ConfigValues.GetFlag(2364)) = c_Titulo
+        partes_Plantilla(Support.ConfigValues.GetFlag(2364)) = nombrePrograma
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2368)) = Support.StringTable.ReadString(106624)
 
-        partes_Plantilla(Support.ConfigValues.GetFlag(2372)) = c_Contenido
+        partes_Plantilla(Support.ConfigValues.GetFlag(2372)) = webEmpresa
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2376)) = Support.StringTable.ReadString(106870)
 
@@ -121,8 +121,8 @@ Partial Public Class EnviarCorreo
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2384)) = Support.StringTable.ReadString(107212)
 
-        ' The content goes into the alert body a second time here, after the notice block.
-        partes_Plantilla(Support.ConfigValues.GetFlag(2388)) = c_Contenido
+        ' The web name goes into the alert body a second time here, after the notice block.
+        partes_Plantilla(Support.ConfigValues.GetFlag(2388)) = webEmpresa
         ' The alert closes with its own fragment, while the other four bodies share one closing
         ' fragment.
         partes_Plantilla(Support.ConfigValues.GetFlag(2392)) = Support.StringTable.ReadString(7663)
@@ -133,21 +133,21 @@ Partial Public Class EnviarCorreo
         Return Plantilla
     End Function
 
-    Private Function BuildConfirmationMessage(ByVal c_Asunto As String, ByVal c_Titulo As String, ByVal c_Contenido As String) As String
+    Private Function BuildConfirmationMessage(ByVal nombreCliente As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
         Dim Plantilla As String = ""
 
         Dim partes_Plantilla() As String = Support.StringArrayFactory.Create(Support.ConfigValues.GetFlag(2396))
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2400)) = Support.StringTable.ReadString(107642)
-        partes_Plantilla(Support.ConfigValues.GetFlag(2404)) = c_Asunto
+        partes_Plantilla(Support.ConfigValues.GetFlag(2404)) = nombreCliente
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2408)) = Support.StringTable.ReadString(108548)
 
-        partes_Plantilla(Support.ConfigValues.GetFlag(2412)) = c_Titulo
+        partes_Plantilla(Support.ConfigValues.GetFlag(2412)) = nombrePrograma
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2416)) = Support.StringTable.ReadString(108794)
 
-        partes_Plantilla(Support.ConfigValues.GetFlag(2420)) = c_Contenido
+        partes_Plantilla(Support.ConfigValues.GetFlag(2420)) = webEmpresa
         partes_Plantilla(Support.ConfigValues.GetFlag(2424)) = Support.StringTable.ReadString(93150)
 
 
