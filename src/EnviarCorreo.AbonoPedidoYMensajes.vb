@@ -29,7 +29,7 @@ Partial Public Class EnviarCorreo
                 Loop
                 If System.IO.File.Exists(nomArchivo) Then
                     ''Adjuntamos el archivo
-                    Dim cuerpo As String = BuildHeaderLine()
+                    Dim cuerpo As String = BuildInvoiceBody()
                     Dim asunto As String = _senderName & " - Su factura"
                     Dim listaAdjuntos As New List(Of String)
                     listaAdjuntos.Add(nomArchivo)
@@ -97,7 +97,7 @@ Partial Public Class EnviarCorreo
                 Loop
                 If System.IO.File.Exists(nomArchivo) Then
                     ''Adjuntamos el archivo
-                    Dim cuerpo As String = BuildContactSummary()
+                    Dim cuerpo As String = BuildOrderBody()
                     Dim asunto As String = _senderName & " - Su Pedido"
                     Dim listaAdjuntos As New List(Of String)
                     listaAdjuntos.Add(nomArchivo)
@@ -225,7 +225,7 @@ Partial Public Class EnviarCorreo
                 If firma = "" Then nombreFirma = "TALLER MODELO"
                 ' No parameter is named mensaje here, so this writes the public Mensaje field. The
                 ' body stays readable after the call.
-                Mensaje = BuildPayload(pregunta, respuesta, firma)
+                Mensaje = BuildAssistanceMessage(pregunta, respuesta, firma)
 
                 ''Enviamos el email con un envio normal
                 _message = New Support.MailSender("Reply-to " & nombreFirma, _smtpUser, _smtpPassword, _smtpHost, asunto, Mensaje, direccion, listaAdjuntos, _enableSsl)
@@ -263,7 +263,7 @@ Partial Public Class EnviarCorreo
                     nombreFirma = "RED ESPECIALIZADA"
                 End If
                 ' This also writes the public Mensaje field.
-                Mensaje = BuildRecipientMessage(pregunta, respuesta, firma)
+                Mensaje = BuildLinkMessage(pregunta, respuesta, firma)
                 ''Enviamos el email con un envio normal
                 _message = New Support.MailSender("Reply-to " & nombreFirma, _smtpUser, _smtpPassword, _smtpHost, asunto, Mensaje, direccion, Nothing, _enableSsl)
 

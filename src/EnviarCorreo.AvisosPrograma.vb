@@ -48,7 +48,7 @@ Partial Public Class EnviarCorreo
             ' _message keep the values from the previous send.
             If IsValidEmail(direccion) Then
 
-                Me.Mensaje = BuildRequestPayload(codPrograma, nombrePrograma, nombreCliente)
+                Me.Mensaje = BuildUpdateMessage(codPrograma, nombrePrograma, nombreCliente)
                 ' The subject starts with a space and carries no customer name; only
                 ' nombrePrograma is appended.
                 Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost, " ha actualizado " & nombrePrograma, Me.Mensaje, direccion, Nothing, Me._enableSsl)
@@ -103,7 +103,7 @@ Partial Public Class EnviarCorreo
 
                 ' The & operator treats Nothing as an empty string, so a Nothing descripcion
                 ' gives a subject beginning with " a " instead of throwing.
-                Me.Mensaje = BuildDetailedPayload(codPrograma, nombrePrograma, nombreCliente, descripcion, enlace, pregunta)
+                Me.Mensaje = BuildAcceptLinkMessage(codPrograma, nombrePrograma, nombreCliente, descripcion, enlace, pregunta)
                 Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost,
                                              descripcion & " a " & nombrePrograma, Me.Mensaje,
                                              direccion, Nothing, Me._enableSsl)
@@ -191,7 +191,7 @@ Partial Public Class EnviarCorreo
 
             If IsValidEmail(direccion) Then
 
-                Me.Mensaje = BuildNotificationMessage(nombreCliente, nombrePrograma, webEmpresa)
+                Me.Mensaje = BuildPurchaseConfirmationMessage(nombreCliente, nombrePrograma, webEmpresa)
                 Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost,
                                              " Confirmacion de " & nombrePrograma, Me.Mensaje,
                                              direccion, Nothing, Me._enableSsl)
@@ -365,7 +365,7 @@ Partial Public Class EnviarCorreo
 
             If IsValidEmail(direccion) Then
 
-                Me.Mensaje = BuildConfirmationMessage(nombreCliente, nombrePrograma, webEmpresa)
+                Me.Mensaje = BuildMaintenanceExpiryMessage(nombreCliente, nombrePrograma, webEmpresa)
                 Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost,
                                              "Caducidad de " & nombrePrograma, Me.Mensaje,
                                              direccion, Nothing, Me._enableSsl)
@@ -411,7 +411,7 @@ Partial Public Class EnviarCorreo
 
                 ' The builder takes numRegistro second, after nombreCliente, which differs
                 ' from the order of this method's parameters.
-                Me.Mensaje = ComposeMail(nombreCliente, numRegistro, nombrePrograma, webEmpresa)
+                Me.Mensaje = BuildLicenceRegistrationMessage(nombreCliente, numRegistro, nombrePrograma, webEmpresa)
                 ' The subject names remitente, not nombreCliente, and is the same in both
                 ' registration senders. Only the body builder differs.
                 Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost,
@@ -459,9 +459,9 @@ Partial Public Class EnviarCorreo
             If IsValidEmail(direccion) Then
 
                 ' This has the same shape as EnviarMensajeRegistroLicencia.
-                ' ComposeMailAlternate is the only difference, and it takes its arguments in
-                ' the same order as ComposeMail.
-                Me.Mensaje = ComposeMailAlternate(nombreCliente, numRegistro, nombrePrograma, webEmpresa)
+                ' BuildTemporaryLicenceRegistrationMessage is the only difference, and it takes
+                ' its arguments in the same order as BuildLicenceRegistrationMessage.
+                Me.Mensaje = BuildTemporaryLicenceRegistrationMessage(nombreCliente, numRegistro, nombrePrograma, webEmpresa)
                 Me._message = New MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost,
                                              remitente & " ha registrado " & nombrePrograma, Me.Mensaje,
                                              direccion, Nothing, Me._enableSsl)

@@ -2,7 +2,7 @@ Imports Support
 
 Partial Public Class EnviarCorreo
 
-        Private Function BuildPayload(ByVal pregunta As String, respuesta As String, firma As String) As String
+        Private Function BuildAssistanceMessage(ByVal pregunta As String, respuesta As String, firma As String) As String
             Dim texto As String = ""
 
             ' Calling Replace on Nothing throws, so the question and the answer must be set.

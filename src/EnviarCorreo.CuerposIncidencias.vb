@@ -9,7 +9,7 @@ Partial Public Class EnviarCorreo
     ''' Each placeholder string is spliced into the markup as given, and cuerpo must not be Nothing
     ''' because Replace is called on it.
     ''' </summary>
-    Private Function BuildHtmlMessage(ByVal cuerpo As String, ByVal idIncidencia As String, ByVal nomCliente As String, ByVal numCliente As String, ByVal tipoCliente As String) As String
+    Private Function BuildClientIncidentMessage(ByVal cuerpo As String, ByVal idIncidencia As String, ByVal nomCliente As String, ByVal numCliente As String, ByVal tipoCliente As String) As String
         Dim cad As String = ""
         cuerpo = cuerpo.Replace(StringTable.ReadString(8017), StringTable.ReadString(62219))
         Dim saludo As String = _senderName
@@ -89,9 +89,9 @@ Partial Public Class EnviarCorreo
               GetSignature() & StringTable.ReadString(7752) & StringTable.ReadString(7779) & StringTable.ReadString(7794)
         Return cad
     End Function
-    Private Function BuildRequestPayload(ByVal codPrograma As Long, ByVal nombrePrograma As String, ByVal nombreCliente As String) As String
+    Private Function BuildUpdateMessage(ByVal codPrograma As Long, ByVal nombrePrograma As String, ByVal nombreCliente As String) As String
         ' Must run before BccAddress is built, because that step reads Footnote and Closing.
-        ApplyStateValues(codPrograma)
+        ApplyProgramTexts(codPrograma)
         ' Overwrites the shared BccAddress field on every call, so the field always holds the text
         ' from the most recent payload.
         BccAddress = StringTable.ReadString(83143) & nombrePrograma &
@@ -107,9 +107,9 @@ Partial Public Class EnviarCorreo
               StringTable.ReadString(7752) & StringTable.ReadString(7779) & StringTable.ReadString(7794)
         Return cad
     End Function
-    Private Function BuildDetailedPayload(ByVal codPrograma As Long, ByVal nombrePrograma As String, ByVal nombreCliente As String, ByVal descripcion As String, ByVal enlace As String, ByVal pregunta As String) As String
+    Private Function BuildAcceptLinkMessage(ByVal codPrograma As Long, ByVal nombrePrograma As String, ByVal nombreCliente As String, ByVal descripcion As String, ByVal enlace As String, ByVal pregunta As String) As String
         ' Must run before BccAddress is built, because that step reads Footnote.
-        ApplyStateValues(codPrograma)
+        ApplyProgramTexts(codPrograma)
         BccAddress = StringTable.ReadString(84781) & nombrePrograma &
                      StringTable.ReadString(83317) & nombreCliente &
                      StringTable.ReadString(83334) & Footnote &

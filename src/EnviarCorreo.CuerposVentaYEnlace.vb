@@ -60,7 +60,7 @@ Partial Public Class EnviarCorreo
             codHTML = codHTML & StringTable.ReadString(25733)
         End If
 
-        ' This closing block matches the ones in BuildHeaderLine and BuildContactSummary, so the
+        ' This closing block matches the ones in BuildInvoiceBody and BuildOrderBody, so the
         ' three should be changed together.
         codHTML = codHTML & StringTable.ReadString(26281) & _senderName & StringTable.ReadString(11917) & BodyText &
             StringTable.ReadString(12295) & Signature & StringTable.ReadString(1608) & Attachment &
@@ -70,7 +70,7 @@ Partial Public Class EnviarCorreo
         Return codHTML
     End Function
 
-    Private Function BuildHeaderLine() As String
+    Private Function BuildInvoiceBody() As String
         Dim codHTML As String = ""
 
         codHTML = StringTable.ReadString(31671)
@@ -91,7 +91,7 @@ Partial Public Class EnviarCorreo
     ''' nomContacto and nomProveedor are public fields set by the caller. A field left as Nothing is
     ''' joined in as empty text.
     ''' </summary>
-    Private Function BuildContactSummary() As String
+    Private Function BuildOrderBody() As String
         Dim codHTML As String = ""
 
         codHTML = StringTable.ReadString(34513) & _senderName & StringTable.ReadString(35219) & nomContacto &
@@ -104,7 +104,7 @@ Partial Public Class EnviarCorreo
         Return codHTML
     End Function
 
-    Private Function BuildRecipientMessage(ByVal pregunta As String, ByVal respuesta As String, ByVal firma As String) As String
+    Private Function BuildLinkMessage(ByVal pregunta As String, ByVal respuesta As String, ByVal firma As String) As String
         Dim codHTML As String = ""
 
         ' pregunta and respuesta must not be Nothing, because Replace is called on them. Both are

@@ -2,9 +2,9 @@ Imports Support
 
 Partial Public Class EnviarCorreo
 
-    Private Function BuildEmailBody(ByVal codPrograma As Long, ByVal nombrePrograma As String, ByVal nombreCliente As String) As String
+    Private Function BuildUserManualMessage(ByVal codPrograma As Long, ByVal nombrePrograma As String, ByVal nombreCliente As String) As String
         ' Kept before the body is built so any state it applies is current when Greeting is read.
-        ApplyStateValues(codPrograma)
+        ApplyProgramTexts(codPrograma)
 
         Dim mensaje As String = ""
 
@@ -46,7 +46,7 @@ Partial Public Class EnviarCorreo
         Return doble_aux
     End Function
 
-    Private Function BuildRecipientEmailBody(ByVal nomCliente As String, ByVal nomPrograma As String, ByVal webEmpresa As String) As String
+    Private Function BuildRegistrationFileMessage(ByVal nomCliente As String, ByVal nomPrograma As String, ByVal webEmpresa As String) As String
         Dim mensaje As String = ""
 
         ' This body ends with the same signature and closing texts as the employee notice.

@@ -38,7 +38,7 @@ Partial Public Class EnviarCorreo
             ' without any message. The incident methods below make no such check.
             If IsValidEmail(direccion) Then
                 'Cargamos en la variable mensaje cuerpo del mensaje
-                Mensaje = ComposeFieldEntry(nombreCliente, programa, numPromocion, webEmpresa)
+                Mensaje = BuildNumberedPromotionMessage(nombreCliente, programa, numPromocion, webEmpresa)
 
                 ' The subject is the remitente argument followed by a fixed table string, and the
                 ' same argument is also used as the sender name.
@@ -74,7 +74,7 @@ Partial Public Class EnviarCorreo
         If continuarEnvio Then
             If IsValidEmail(direccion) Then
                 'Cargamos en la variable mensaje cuerpo del mensaje
-                Mensaje = BuildEmailBody(codPrograma, nombrePrograma, nombreCliente)
+                Mensaje = BuildUserManualMessage(codPrograma, nombrePrograma, nombreCliente)
 
                 ' The subject is a fixed table string followed by nombrePrograma.
                 Me._message = New Support.MailSender(remitente, Me._smtpUser, Me._smtpPassword, Me._smtpHost, Support.StringTable.ReadString(7958) & nombrePrograma, Mensaje, direccion, Nothing, Me._enableSsl)
@@ -142,7 +142,7 @@ Partial Public Class EnviarCorreo
 
         If continuarEnvio Then
             'Cargamos en la variable mensaje cuerpo del mensaje
-            Me.Mensaje = BuildHtmlMessage(pregunta, idIncidencia, nomCliente, numCliente, tipoCliente)
+            Me.Mensaje = BuildClientIncidentMessage(pregunta, idIncidencia, nomCliente, numCliente, tipoCliente)
             SendMessage(asunto, direccion)
         End If
     End Sub

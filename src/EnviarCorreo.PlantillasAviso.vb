@@ -7,7 +7,7 @@ Partial Public Class EnviarCorreo
     ''' Builds the body from stored text pieces and the caller's values, which go in unchanged, so
     ''' they must already be valid HTML fragments.
     ''' </summary>
-    Private Function ComposeMail(ByVal nombreCliente As String, ByVal numRegistro As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
+    Private Function BuildLicenceRegistrationMessage(ByVal nombreCliente As String, ByVal numRegistro As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
 
         Dim c As String = ""
 
@@ -40,7 +40,7 @@ Partial Public Class EnviarCorreo
 
     End Function
 
-    Private Function ComposeMailAlternate(ByVal nombreCliente As String, ByVal numRegistro As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
+    Private Function BuildTemporaryLicenceRegistrationMessage(ByVal nombreCliente As String, ByVal numRegistro As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
 
         Dim c As String = ""
 
@@ -60,7 +60,7 @@ Partial Public Class EnviarCorreo
 
     End Function
 
-    Private Function ComposeFieldEntry(ByVal nombreCliente As String, ByVal programa As String, ByVal numPromocion As String, ByVal webEmpresa As String) As String
+    Private Function BuildNumberedPromotionMessage(ByVal nombreCliente As String, ByVal programa As String, ByVal numPromocion As String, ByVal webEmpresa As String) As String
 
         ' programa must not be Nothing. The stored prefix is added only when its length exceeds the
         ' configured limit.

@@ -6,7 +6,7 @@ Partial Public Class EnviarCorreo
     ''' Sets the greeting, closing and footnote texts for one program code. Codes outside the
     ''' configured range, offset 10, and offsets with no case all leave the three fields unchanged.
     ''' </summary>
-    Private Sub ApplyStateValues(ByVal codPrograma As Long)
+    Private Sub ApplyProgramTexts(ByVal codPrograma As Long)
         ' The code is turned into an offset from a configured base, so the cases below are
         ' relative and do not depend on the absolute code values. For example, with a base of
         ' 1000, code 1049 gives offset 49 and selects the same texts as code 1000.

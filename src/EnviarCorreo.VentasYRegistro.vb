@@ -207,7 +207,7 @@ Partial Public Class EnviarCorreo
                     espera += ConfigValues.GetFlag(260)
                 Loop
                 If File.Exists(nomArchivo) Then
-                    cuerpo = BuildRecipientEmailBody(nomCliente, nomPrograma, webEmpresa)
+                    cuerpo = BuildRegistrationFileMessage(nomCliente, nomPrograma, webEmpresa)
                     asunto = StringTable.ReadString(1724) & nomPrograma
                     adjuntos = New List(Of String)
                     adjuntos.Add(nomArchivo)

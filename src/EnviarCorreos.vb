@@ -70,7 +70,7 @@ Partial Public Class EnviarCorreo
         Return Plantilla
     End Function
 
-    Private Function BuildNotificationMessage(ByVal nombreCliente As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
+    Private Function BuildPurchaseConfirmationMessage(ByVal nombreCliente As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
         Dim Plantilla As String = ""
 
         Dim partes_Plantilla() As String = Support.StringArrayFactory.Create(Support.ConfigValues.GetFlag(2316))
@@ -133,7 +133,7 @@ Partial Public Class EnviarCorreo
         Return Plantilla
     End Function
 
-    Private Function BuildConfirmationMessage(ByVal nombreCliente As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
+    Private Function BuildMaintenanceExpiryMessage(ByVal nombreCliente As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
         Dim Plantilla As String = ""
 
         Dim partes_Plantilla() As String = Support.StringArrayFactory.Create(Support.ConfigValues.GetFlag(2396))
