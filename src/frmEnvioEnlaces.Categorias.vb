@@ -6,7 +6,7 @@ Partial Public Class frmEnvioEnlaces
     ''' Handles the delete button. It deletes the category whose id is in lblIdPadre.Tag, only after
     ''' the user confirms.
     ''' </summary>
-    Private Sub SaveLinkChanges(sender As Object, e As EventArgs) Handles btnBorrarNodo.Click
+    Private Sub OnDeleteNodeClick(sender As Object, e As EventArgs) Handles btnBorrarNodo.Click
         ' With Option Strict Off, Tag is compared late-bound. At 35 or above the click does
         ' nothing, not even the reminder below.
         If txtRespuesta.Tag < 35 Then

@@ -49,7 +49,7 @@ Partial Public Class frmEnvioEnlaces
             lblNomCliente.Tag = 0
         End If
         ' Filling txtEmail here is no change of address by the user.
-        _isFeatureTwoEnabled = Support.ConfigValues.GetFlag(7772) <> 0
+        _emailCambiado = Support.ConfigValues.GetFlag(7772) <> 0
 
     End Sub
     Private Sub OnPanelObjectSelected(sender As Object, e As Object)
@@ -117,7 +117,7 @@ Partial Public Class frmEnvioEnlaces
 
 #Region "MouseDown"
 
-    Private Sub HandleUnusedEvent(sender As Object, e As EventArgs) Handles trvEnlaces.Click
+    Private Sub OnTreeViewClick(sender As Object, e As EventArgs) Handles trvEnlaces.Click
 
     End Sub
 
@@ -180,8 +180,8 @@ Partial Public Class frmEnvioEnlaces
             Dim nombreEnvio As String = Split(lblNomCliente.Text, " ")(2)
             ' A change to txtEmail after the customer's email was loaded sets this flag. Once it
             ' is set, the greeting uses the email address instead of the name.
-            If _isFeatureTwoEnabled Then nombreEnvio = Me.txtEmail.Text
-            envioMail.EnviarMensajeAsistencia(Me.txtEmail.Text, "Hola  " & nombreEnvio, Me.txtPregunta.Text, txtRespuesta.Text, _textoAuxiliar3)
+            If _emailCambiado Then nombreEnvio = Me.txtEmail.Text
+            envioMail.EnviarMensajeAsistencia(Me.txtEmail.Text, "Hola  " & nombreEnvio, Me.txtPregunta.Text, txtRespuesta.Text, _firma)
 
             ' History is written only when a customer id was found.
             If lblNomCliente.Tag > 0 Then
@@ -245,18 +245,18 @@ Partial Public Class frmEnvioEnlaces
     Private Sub OnSolverChecked(sender As Object, e As EventArgs) Handles optSolver.CheckedChanged
         If optSolver.Checked Then
             ' The chosen option sets the value passed to EnviarMensajeAsistencia with the message.
-            _textoAuxiliar3 = "USUARIO_CORREO"
+            _firma = "USUARIO_CORREO"
         End If
     End Sub
 
     Private Sub OnTpvChecked(sender As Object, e As EventArgs) Handles optTPV.CheckedChanged
         If optTPV.Checked Then
-            _textoAuxiliar3 = "Gestiones"
+            _firma = "Gestiones"
         End If
     End Sub
 
-    Private Sub OnFormLoadInit(sender As Object, e As EventArgs) Handles txtEmail.TextChanged
-        _isFeatureTwoEnabled = True
+    Private Sub OnEmailTextChanged(sender As Object, e As EventArgs) Handles txtEmail.TextChanged
+        _emailCambiado = True
         ' Editing the email hides the "sent" notice until the next send.
         Me.lblMensajeEnviado.Visible = False
     End Sub
@@ -264,7 +264,7 @@ Partial Public Class frmEnvioEnlaces
     Private Sub HandleUnusedEvent3(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub OnDeleteNodeClick(sender As Object, e As EventArgs) Handles btnModifcarPregunta.Click
+    Private Sub OnModifyQuestionClick(sender As Object, e As EventArgs) Handles btnModifcarPregunta.Click
         If lblIdPadre.Tag > 0 Then
             Dim result As MsgBoxResult = MsgBox("¿Desea modificar la pregunta?", vbInformation + MsgBoxStyle.YesNo, "Modificar pregunta")
             If result = MsgBoxResult.Yes Then

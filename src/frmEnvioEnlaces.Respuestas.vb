@@ -101,10 +101,10 @@ Partial Public Class frmEnvioEnlaces
 
     Private Sub OnSearchKeyPress(sender As Object, e As KeyPressEventArgs) Handles txtBuscaRespuesta.KeyPress
         ' Enter in the search box runs the same path as the search button.
-        If e.KeyChar = Convert.ToChar(Keys.Enter) Then OnSearchTextChanged(cmdBuscarRespuesta, Nothing)
+        If e.KeyChar = Convert.ToChar(Keys.Enter) Then OnSearchClick(cmdBuscarRespuesta, Nothing)
     End Sub
 
-    Private Sub OnSearchTextChanged(sender As Object, e As EventArgs) Handles cmdBuscarRespuesta.Click
+    Private Sub OnSearchClick(sender As Object, e As EventArgs) Handles cmdBuscarRespuesta.Click
         ' An empty search box does not query or clear the grid.
         If txtBuscaRespuesta.Text.Length > 0 Then SearchAnswers()
     End Sub
@@ -168,7 +168,7 @@ Partial Public Class frmEnvioEnlaces
         ' Row index -1 is the header, so header clicks are ignored.
         If e.RowIndex > -1 Then
             Dim codPregunta As Integer = gridPreguntas.Rows(e.RowIndex).Cells(Constantes.COLUMNA_CODIGO_RESPUESTA).Value
-            ' Keeps the selected answer code, which OnSaveClick links to the question in
+            ' Keeps the selected answer code, which OnLinkClick links to the question in
             ' lblIdPadre.Tag.
             lblCodRespuestaAnterior.Tag = codPregunta
             txtRespuesta.Text = LoadAnswerText(codPregunta)
@@ -219,7 +219,7 @@ Partial Public Class frmEnvioEnlaces
         datos.Close()
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles btnEnlazar.Click
+    Private Sub OnLinkClick(sender As Object, e As EventArgs) Handles btnEnlazar.Click
 
         Dim strSql As String = Constantes.ACTUALIZA_SENTENCIA_DE_RESPUESTAS_POR_CODIGO_DE_PREGUNTA & lblCodRespuestaAnterior.Tag & Constantes.CREACION_DE_PREGUNTAS & lblIdPadre.Tag
         _conexionBd.GrabacionBD(strSql)
@@ -264,7 +264,7 @@ Partial Public Class frmEnvioEnlaces
 
     End Sub
 
-    Private Sub OnDeleteClick(sender As Object, e As EventArgs) Handles btnBorrarRespuesta.Click
+    Private Sub OnDeleteAnswerClick(sender As Object, e As EventArgs) Handles btnBorrarRespuesta.Click
         ' Only codes above NO_BORRAR_RESPUESTA can be removed, and only after the user answers
         ' Yes.
         If txtRespuesta.Tag > Constantes.NO_BORRAR_RESPUESTA Then
@@ -274,7 +274,7 @@ Partial Public Class frmEnvioEnlaces
 
                 FillCategoriesDataSet()
                 trvEnlaces.Nodes.Clear()
-                ' Here the tree is rebuilt starting from 1, while OnSaveClick starts from 0.
+                ' Here the tree is rebuilt starting from 1, while OnLinkClick starts from 0.
                 LoadTreeNodes(1, Nothing)
             End If
         Else

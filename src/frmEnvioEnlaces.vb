@@ -22,8 +22,8 @@ Partial Public Class frmEnvioEnlaces
     Dim _textoAuxiliar1 As String = ""
     Dim _textoAuxiliar2 As String = ""
     Dim _enviarCorreo As EnviarCorreo
-    Dim _textoAuxiliar3 As String = ""
-    Dim _isFeatureTwoEnabled As Boolean = Support.ConfigValues.GetFlag(7772) <> 0
+    Dim _firma As String = ""
+    Dim _emailCambiado As Boolean = Support.ConfigValues.GetFlag(7772) <> 0
     Dim _isFeatureThreeEnabled As Boolean = Support.ConfigValues.GetFlag(7776) <> 0
 
     Dim _dataSet As DataSet
