@@ -40,7 +40,6 @@ Partial Public Class EnviarCorreo
                     ' keeps pumping messages and the wait form stays responsive.
                     _sendThread = New Threading.Thread(AddressOf _message.EnviarCorreoConAviso)
                     _sendThread.Start()
-                    Dim mensajeAviso As String = "Se está procesando el envío de correo...."
                     ToggleWaitForm(True)
                     Dim vivo As Boolean = True
                     ' The wait form is hidden only once the thread has ended. The thread state is
@@ -65,7 +64,6 @@ Partial Public Class EnviarCorreo
                     _waitForm = New frmEnviar("Enviando mail...")
                     _waitForm.Espera_Retardo()
                     _waitForm.Show()
-                Else
                 End If
             End If
         End If
@@ -108,7 +106,6 @@ Partial Public Class EnviarCorreo
                     ' body and the order send routine.
                     _sendThread = New Threading.Thread(AddressOf _message.enviarCorreoPedidoAviso)
                     _sendThread.Start()
-                    Dim mensajeAviso As String = "Se está procesando el envío de correo...."
                     ToggleWaitForm(True)
                     Dim vivo As Boolean = True
                     Do
@@ -127,7 +124,6 @@ Partial Public Class EnviarCorreo
                     _waitForm = New frmEnviar("Enviando mail...")
                     _waitForm.Espera_Retardo()
                     _waitForm.Show()
-                Else
                 End If
             End If
         End If
@@ -162,8 +158,7 @@ Partial Public Class EnviarCorreo
                 ' False result raises the notice.
                 If objMensaje.SendHtmlEmail() Then
                 Else
-                    Dim msg As String = "No se ha podido enviar el correo electrónico. Revise la dirección de correo facilitada."
-                    MsgBox(msg, vbExclamation, "AVISO")
+                    MsgBox("No se ha podido enviar el correo electrónico. Revise la dirección de correo facilitada.", vbExclamation, "AVISO")
                 End If
             End If
         End If
@@ -280,7 +275,6 @@ Partial Public Class EnviarCorreo
         Dim enviado As Boolean = True
         ''Iniciamos el nuevo hilo
         _sendThread.Start()
-        Dim msg As String = "Se está procesando el envío de correo...."
         ToggleWaitForm(True)
         Dim vivo As Boolean = True
         Do
@@ -305,8 +299,7 @@ Partial Public Class EnviarCorreo
             _waitForm.Espera_Retardo()
             _waitForm.Show()
         Else
-            Dim aviso As String = "No se ha podido enviar el correo electrónico. Revise la dirección de correo facilitada."
-            Dim respuesta As MsgBoxResult = MsgBox(aviso, vbExclamation, "AVISO")
+            MsgBox("No se ha podido enviar el correo electrónico. Revise la dirección de correo facilitada.", vbExclamation, "AVISO")
         End If
     End Sub
     ''' <summary>
@@ -316,7 +309,6 @@ Partial Public Class EnviarCorreo
         Dim enviado As Boolean = True
         ''Iniciamos el nuevo hilo
         _sendThread.Start()
-        Dim msg As String = "Se está procesando el envío de correo...."
         Dim vivo As Boolean = True
         Do
             vivo = _sendThread.IsAlive

@@ -303,7 +303,6 @@ Partial Public Class EnviarCorreo
     ''' </summary>
     Private Function BuildPromotionMessage(ByVal Cliente As String, ByVal Programa As String,
                                          ByVal WebEmpresa As String, ByVal Descuento As String, ByVal Codigo As String) As String
-        Dim cStrMensaje As String = ""
 
         ' Every index flag read below must be smaller than this array's length, or the
         ' assignment throws IndexOutOfRangeException.
@@ -332,11 +331,9 @@ Partial Public Class EnviarCorreo
         ' String.Concat joins the slots with no separator, so any spacing has to be inside the
         ' fixed texts. A slot left unassigned is Nothing and joins as an empty string. The
         ' signature and three more fixed texts always follow the array.
-        cStrMensaje = String.Concat(cArray) & GetSignature() &
+        Return String.Concat(cArray) & GetSignature() &
             StringTable.ReadString(7752) & StringTable.ReadString(7779) &
             StringTable.ReadString(7794)
-
-        Return cStrMensaje
     End Function
 
 

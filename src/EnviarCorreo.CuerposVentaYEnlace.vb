@@ -92,21 +92,15 @@ Partial Public Class EnviarCorreo
     ''' joined in as empty text.
     ''' </summary>
     Private Function BuildOrderBody() As String
-        Dim codHTML As String = ""
-
-        codHTML = StringTable.ReadString(34513) & _senderName & StringTable.ReadString(35219) & nomContacto &
+        Return StringTable.ReadString(34513) & _senderName & StringTable.ReadString(35219) & nomContacto &
             StringTable.ReadString(36187) & nomProveedor & StringTable.ReadString(36194) & _senderName &
             StringTable.ReadString(11917) & BodyText & StringTable.ReadString(12295) & Signature &
             StringTable.ReadString(1608) & Attachment & StringTable.ReadString(12653) & BccAddress &
             StringTable.ReadString(13263) & BccAddress & StringTable.ReadString(13386) & ReplyTo &
             StringTable.ReadString(13766)
-
-        Return codHTML
     End Function
 
     Private Function BuildLinkMessage(ByVal pregunta As String, ByVal respuesta As String, ByVal firma As String) As String
-        Dim codHTML As String = ""
-
         ' pregunta and respuesta must not be Nothing, because Replace is called on them. Both are
         ' ByVal, so the caller's strings stay unchanged.
         pregunta = pregunta.Replace(StringTable.ReadString(8017), StringTable.ReadString(8022))
@@ -130,10 +124,8 @@ Partial Public Class EnviarCorreo
             complemento = ""
         End If
 
-        codHTML = StringTable.ReadString(41824) & pregunta & StringTable.ReadString(44026) & respuesta &
+        Return StringTable.ReadString(41824) & pregunta & StringTable.ReadString(44026) & respuesta &
             StringTable.ReadString(45796) & respuesta & StringTable.ReadString(45801) & complemento &
             StringTable.ReadString(46179)
-
-        Return codHTML
     End Function
 End Class

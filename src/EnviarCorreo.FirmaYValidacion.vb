@@ -6,20 +6,15 @@ Partial Public Class EnviarCorreo
         ' Kept before the body is built so any state it applies is current when Greeting is read.
         ApplyProgramTexts(codPrograma)
 
-        Dim mensaje As String = ""
-
-        mensaje = StringTable.GetText(120629) & nombrePrograma & StringTable.GetText(121189) & nombreCliente & StringTable.GetText(121505) & nombrePrograma & StringTable.GetText(121707) & Greeting & StringTable.GetText(84656) & GetSignature() & StringTable.GetText(7752) & StringTable.GetText(7779) & StringTable.GetText(7794)
-
-        Return mensaje
+        Return StringTable.GetText(120629) & nombrePrograma & StringTable.GetText(121189) & nombreCliente & StringTable.GetText(121505) & nombrePrograma & StringTable.GetText(121707) & Greeting & StringTable.GetText(84656) & GetSignature() & StringTable.GetText(7752) & StringTable.GetText(7779) & StringTable.GetText(7794)
     End Function
 
     Private Function GetSignature() As Object
-        Dim firma As String = StringTable.GetText(122241)
-        Return firma
+        Return StringTable.GetText(122241)
     End Function
 
     Private Function IsValidEmail(ByVal salidaEmail As String) As Boolean
-        Dim doble_aux As Boolean = False
+        Dim valido As Boolean = False
         If salidaEmail.Length > 5 Then
             If salidaEmail.Contains("@") Then
                 ' Only the text before the first "@" and the text between the first and second "@"
@@ -31,7 +26,7 @@ Partial Public Class EnviarCorreo
                         ' Split(parteDominio, ".")(1) cannot go out of range because the domain
                         ' was checked to contain a dot. Only the first two dot-separated pieces
                         ' are checked.
-                        If Split(parteDominio, ".")(0).Length > 0 And Split(parteDominio, ".")(1).Length > 0 Then doble_aux = True
+                        If Split(parteDominio, ".")(0).Length > 0 And Split(parteDominio, ".")(1).Length > 0 Then valido = True
                     End If
                 End If
             End If
@@ -39,28 +34,23 @@ Partial Public Class EnviarCorreo
 
         ' The warning box is shown here, so a caller receiving False has already had the user
         ' warned.
-        If doble_aux = False Then
+        If valido = False Then
             MsgBox(StringTable.GetText(125957), MsgBoxStyle.Exclamation, StringTable.GetText(126056))
         End If
 
-        Return doble_aux
+        Return valido
     End Function
 
     Private Function BuildRegistrationFileMessage(ByVal nomCliente As String, ByVal nomPrograma As String, ByVal webEmpresa As String) As String
-        Dim mensaje As String = ""
-
         ' This body ends with the same signature and closing texts as the employee notice.
-        mensaje = StringTable.GetText(126087) & nomCliente & StringTable.GetText(126957) & nomPrograma & StringTable.GetText(127199) & nomPrograma & StringTable.GetText(127365) & LookupDisplayName(nomPrograma) & StringTable.GetText(128267) & webEmpresa & StringTable.GetText(93150) & GetSignature() & StringTable.GetText(7752) & StringTable.GetText(7779) & StringTable.GetText(7794)
-
-        Return mensaje
+        Return StringTable.GetText(126087) & nomCliente & StringTable.GetText(126957) & nomPrograma & StringTable.GetText(127199) & nomPrograma & StringTable.GetText(127365) & LookupDisplayName(nomPrograma) & StringTable.GetText(128267) & webEmpresa & StringTable.GetText(93150) & GetSignature() & StringTable.GetText(7752) & StringTable.GetText(7779) & StringTable.GetText(7794)
     End Function
 
     Private Function LookupDisplayName(ByVal texto As String) As String
         Dim valRet As String = ""
 
         ' Matching is done on the upper-cased text. With no match, the result is an empty string.
-        Dim valorMayus As String = UCase(texto)
-        Select Case valorMayus
+        Select Case UCase(texto)
             Case StringTable.GetText(129291) : valRet = StringTable.GetText(129615)
             Case StringTable.GetText(129312) : valRet = StringTable.GetText(129686)
             Case StringTable.GetText(129329) : valRet = StringTable.GetText(129753)

@@ -19,8 +19,7 @@ Partial Public Class EnviarCorreo
         If _smtpUser.Length = Support.ConfigValues.GetFlag(944) Or _smtpPassword.Length = Support.ConfigValues.GetFlag(948) Or _smtpHost.Length = Support.ConfigValues.GetFlag(952) Then
             Dim formulario As EnvioEmail.frmOpciones
             formulario = New EnvioEmail.frmOpciones(_connection, _utilities, Support.ConfigValues.GetFlag(956) <> 0)
-            Dim resultado As Integer = formulario.ShowDialog
-            If resultado = Support.ConfigValues.GetFlag(960) Then
+            If formulario.ShowDialog = Support.ConfigValues.GetFlag(960) Then
                 'En este caso ya tenemos todos los datos necesarios para enviar correos...
                 LoadSettings()
                 continuarEnvio = Support.ConfigValues.GetFlag(964) <> 0
@@ -60,8 +59,7 @@ Partial Public Class EnviarCorreo
         If _smtpUser.Length = Support.ConfigValues.GetFlag(972) Or _smtpPassword.Length = Support.ConfigValues.GetFlag(976) Or _smtpHost.Length = Support.ConfigValues.GetFlag(980) Then
             Dim formulario As EnvioEmail.frmOpciones
             formulario = New EnvioEmail.frmOpciones(_connection, _utilities, Support.ConfigValues.GetFlag(984) <> 0)
-            Dim resultado As Integer = formulario.ShowDialog
-            If resultado = Support.ConfigValues.GetFlag(988) Then
+            If formulario.ShowDialog = Support.ConfigValues.GetFlag(988) Then
                 'En este caso ya tenemos todos los datos necesarios para enviar correos...
                 LoadSettings()
                 continuarEnvio = Support.ConfigValues.GetFlag(992) <> 0
@@ -98,8 +96,7 @@ Partial Public Class EnviarCorreo
         If _smtpUser.Length = Support.ConfigValues.GetFlag(1000) Or _smtpPassword.Length = Support.ConfigValues.GetFlag(1004) Or _smtpHost.Length = Support.ConfigValues.GetFlag(1008) Then
             Dim formulario As EnvioEmail.frmOpciones
             formulario = New EnvioEmail.frmOpciones(_connection, _utilities, Support.ConfigValues.GetFlag(1012) <> 0)
-            Dim resultado As Integer = formulario.ShowDialog
-            If resultado = Support.ConfigValues.GetFlag(1016) Then
+            If formulario.ShowDialog = Support.ConfigValues.GetFlag(1016) Then
                 'En este caso ya tenemos todos los datos necesarios para enviar correos...
                 LoadSettings()
                 continuarEnvio = Support.ConfigValues.GetFlag(1020) <> 0
@@ -170,7 +167,6 @@ Partial Public Class EnviarCorreo
     Private Function BuildReportBody(cuerpo As String, nombreEmpleado As String) As String
         ' cuerpo must be non-Nothing because Replace is called on it.
         cuerpo = cuerpo.Replace(Support.StringTable.ReadString(8017), Support.StringTable.ReadString(8022))
-        Dim aux As String = ""
         Dim sArr() As String
         ' The array length and every index come from configuration. An index at or past the length
         ' throws IndexOutOfRangeException. Slots left unassigned stay Nothing, and String.Concat
@@ -206,8 +202,7 @@ Partial Public Class EnviarCorreo
         sArr(Support.ConfigValues.GetFlag(1132)) = Support.StringTable.ReadString(13386)
         sArr(Support.ConfigValues.GetFlag(1136)) = ReplyTo
         sArr(Support.ConfigValues.GetFlag(1140)) = Support.StringTable.ReadString(13766)
-        aux = String.Concat(sArr)
-        Return aux
+        Return String.Concat(sArr)
     End Function
 
     Public Sub EnviarMensajeReciboBancario(direccion As String, asunto As String, cuenta As String, importe As String, concepto As String, nomEmpleado As String)
@@ -218,8 +213,7 @@ Partial Public Class EnviarCorreo
         If _smtpUser.Length = Support.ConfigValues.GetFlag(1148) Or _smtpPassword.Length = Support.ConfigValues.GetFlag(1152) Or _smtpHost.Length = Support.ConfigValues.GetFlag(1156) Then
             Dim formulario As EnvioEmail.frmOpciones
             formulario = New EnvioEmail.frmOpciones(_connection, _utilities, Support.ConfigValues.GetFlag(1160) <> 0)
-            Dim resultado As Integer = formulario.ShowDialog
-            If resultado = Support.ConfigValues.GetFlag(1164) Then
+            If formulario.ShowDialog = Support.ConfigValues.GetFlag(1164) Then
                 'En este caso ya tenemos todos los datos necesarios para enviar correos...
                 LoadSettings()
                 continuarEnvio = Support.ConfigValues.GetFlag(1168) <> 0
@@ -229,7 +223,6 @@ Partial Public Class EnviarCorreo
             continuarEnvio = Support.ConfigValues.GetFlag(1168) <> 0
         End If
 
-        Dim textoEspera As String
         Dim hiloActivo As Boolean
 
         If continuarEnvio Then
@@ -242,7 +235,6 @@ Partial Public Class EnviarCorreo
             ' by the first poll.
             Me._sendThread.Start()
 
-            textoEspera = Support.StringTable.ReadString(2622)
             ToggleWaitForm(Support.ConfigValues.GetFlag(1172) <> 0)
             hiloActivo = Support.ConfigValues.GetFlag(1176) <> 0
             ' Polls the send thread until it ends. Application.DoEvents keeps the window pumping
@@ -271,9 +263,6 @@ Partial Public Class EnviarCorreo
     End Sub
 
     Private Function BuildBankReceiptBody(cuentaDestino As String, importe As String, concepto As String, nombreEmpleado As String) As String
-
-        Dim aux As String = ""
-
         Dim sArr() As String
         ' Same layout rule as the report body: the length and indexes come from configuration, and
         ' unassigned slots concatenate as empty strings.
@@ -309,10 +298,7 @@ Partial Public Class EnviarCorreo
         sArr(Support.ConfigValues.GetFlag(1312)) = Support.StringTable.ReadString(13386)
         sArr(Support.ConfigValues.GetFlag(1316)) = ReplyTo
         sArr(Support.ConfigValues.GetFlag(1320)) = Support.StringTable.ReadString(13766)
-        aux = String.Concat(sArr)
-
-        Return aux
-
+        Return String.Concat(sArr)
     End Function
 
 #End Region

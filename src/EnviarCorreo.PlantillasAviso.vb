@@ -8,9 +8,6 @@ Partial Public Class EnviarCorreo
     ''' they must already be valid HTML fragments.
     ''' </summary>
     Private Function BuildLicenceRegistrationMessage(ByVal nombreCliente As String, ByVal numRegistro As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
-
-        Dim c As String = ""
-
         ' String.Concat joins the pieces in array order, so the output order comes from the
         ' indices in the config values, not from the order of the lines below. Every index must
         ' fall inside this array's size. Any slot left unset stays Nothing, and Concat treats it
@@ -34,16 +31,10 @@ Partial Public Class EnviarCorreo
 
         ' The signature and the three stored footer pieces always come after the array pieces, in
         ' this fixed order.
-        c = String.Concat(aTrozos) & GetSignature() & Support.StringTable.GetText(7752) & Support.StringTable.GetText(7779) & Support.StringTable.GetText(7794)
-
-        Return c
-
+        Return String.Concat(aTrozos) & GetSignature() & Support.StringTable.GetText(7752) & Support.StringTable.GetText(7779) & Support.StringTable.GetText(7794)
     End Function
 
     Private Function BuildTemporaryLicenceRegistrationMessage(ByVal nombreCliente As String, ByVal numRegistro As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
-
-        Dim c As String = ""
-
         Dim aTrozos() As String = Support.StringArrayFactory.CreateArray(Support.ConfigValues.GetFlag(2820))
 
         aTrozos(Support.ConfigValues.GetFlag(2824)) = Support.StringTable.GetText(126087)
@@ -54,19 +45,13 @@ Partial Public Class EnviarCorreo
         aTrozos(Support.ConfigValues.GetFlag(2844)) = webEmpresa
         aTrozos(Support.ConfigValues.GetFlag(2848)) = Support.StringTable.GetText(93150)
 
-        c = String.Concat(aTrozos) & GetSignature() & Support.StringTable.GetText(7752) & Support.StringTable.GetText(7779) & Support.StringTable.GetText(7794)
-
-        Return c
-
+        Return String.Concat(aTrozos) & GetSignature() & Support.StringTable.GetText(7752) & Support.StringTable.GetText(7779) & Support.StringTable.GetText(7794)
     End Function
 
     Private Function BuildNumberedPromotionMessage(ByVal nombreCliente As String, ByVal programa As String, ByVal numPromocion As String, ByVal webEmpresa As String) As String
-
         ' programa must not be Nothing. The stored prefix is added only when its length exceeds the
         ' configured limit.
         If programa.Length > Support.ConfigValues.GetFlag(2852) Then programa = Support.StringTable.GetText(135489) & programa
-
-        Dim c As String = ""
 
         Dim aTrozos() As String = Support.StringArrayFactory.CreateArray(Support.ConfigValues.GetFlag(2856))
 
@@ -80,10 +65,7 @@ Partial Public Class EnviarCorreo
         aTrozos(Support.ConfigValues.GetFlag(2888)) = webEmpresa
         aTrozos(Support.ConfigValues.GetFlag(2892)) = Support.StringTable.GetText(93150)
 
-        c = String.Concat(aTrozos) & GetSignature() & Support.StringTable.GetText(7752) & Support.StringTable.GetText(7779) & Support.StringTable.GetText(7794)
-
-        Return c
-
+        Return String.Concat(aTrozos) & GetSignature() & Support.StringTable.GetText(7752) & Support.StringTable.GetText(7779) & Support.StringTable.GetText(7794)
     End Function
 
 #End Region

@@ -5,8 +5,6 @@ Partial Public Class EnviarCorreo
     ''' any markup in them becomes part of the body.
     ''' </summary>
     Private Function BuildPaymentMessage(ByVal nombreCliente As String, ByVal nombrePrograma As String, ByVal webEmpresa As String, ByVal importe As Double) As String
-        Dim Plantilla As String = ""
-
         ' The array length and every slot index come from GetFlag. String.Concat joins the slots
         ' by index, not in the order of the assignments below, so moving a line here does not move
         ' its fragment in the output.
@@ -34,9 +32,7 @@ Partial Public Class EnviarCorreo
 
         ' The signature and the three closing fragments always follow the joined parts. All five
         ' builders end the same way, so a change here belongs in each of them.
-        Plantilla = String.Concat(partes_Plantilla) & GetSignature() & Support.StringTable.ReadString(7752) & Support.StringTable.ReadString(7779) & Support.StringTable.ReadString(7794)
-
-        Return Plantilla
+        Return String.Concat(partes_Plantilla) & GetSignature() & Support.StringTable.ReadString(7752) & Support.StringTable.ReadString(7779) & Support.StringTable.ReadString(7794)
     End Function
 
     ''' <summary>
@@ -44,8 +40,6 @@ Partial Public Class EnviarCorreo
     ''' and web name differ.
     ''' </summary>
     Private Function BuildPaymentReminderMessage(ByVal nombreCliente As String, ByVal nombrePrograma As String, ByVal webEmpresa As String, ByVal importe As Double) As String
-        Dim Plantilla As String = ""
-
         Dim partes_Plantilla() As String = Support.StringArrayFactory.Create(Support.ConfigValues.GetFlag(2276))
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2280)) = Support.StringTable.ReadString(85724)
@@ -65,14 +59,10 @@ Partial Public Class EnviarCorreo
         partes_Plantilla(Support.ConfigValues.GetFlag(2312)) = Support.StringTable.ReadString(93150)
 
 
-        Plantilla = String.Concat(partes_Plantilla) & GetSignature() & Support.StringTable.ReadString(7752) & Support.StringTable.ReadString(7779) & Support.StringTable.ReadString(7794)
-
-        Return Plantilla
+        Return String.Concat(partes_Plantilla) & GetSignature() & Support.StringTable.ReadString(7752) & Support.StringTable.ReadString(7779) & Support.StringTable.ReadString(7794)
     End Function
 
     Private Function BuildPurchaseConfirmationMessage(ByVal nombreCliente As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
-        Dim Plantilla As String = ""
-
         Dim partes_Plantilla() As String = Support.StringArrayFactory.Create(Support.ConfigValues.GetFlag(2316))
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2320)) = Support.StringTable.ReadString(99738)
@@ -88,14 +78,10 @@ Partial Public Class EnviarCorreo
         partes_Plantilla(Support.ConfigValues.GetFlag(2344)) = Support.StringTable.ReadString(93150)
 
 
-        Plantilla = String.Concat(partes_Plantilla) & GetSignature() & Support.StringTable.ReadString(7752) & Support.StringTable.ReadString(7779) & Support.StringTable.ReadString(7794)
-
-        Return Plantilla
+        Return String.Concat(partes_Plantilla) & GetSignature() & Support.StringTable.ReadString(7752) & Support.StringTable.ReadString(7779) & Support.StringTable.ReadString(7794)
     End Function
 
     Private Function BuildAlertMessage(ByVal nombreCliente As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
-        Dim Plantilla As String = ""
-
         Dim c_Aviso As String = Support.StringTable.ReadString(103742)
         ' Or does not short-circuit, so both Contains calls always run. A Nothing program or web
         ' name throws here even when the other test has already matched. Either match replaces the
@@ -128,14 +114,10 @@ Partial Public Class EnviarCorreo
         partes_Plantilla(Support.ConfigValues.GetFlag(2392)) = Support.StringTable.ReadString(7663)
 
 
-        Plantilla = String.Concat(partes_Plantilla) & GetSignature() & Support.StringTable.ReadString(7752) & Support.StringTable.ReadString(7779) & Support.StringTable.ReadString(7794)
-
-        Return Plantilla
+        Return String.Concat(partes_Plantilla) & GetSignature() & Support.StringTable.ReadString(7752) & Support.StringTable.ReadString(7779) & Support.StringTable.ReadString(7794)
     End Function
 
     Private Function BuildMaintenanceExpiryMessage(ByVal nombreCliente As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
-        Dim Plantilla As String = ""
-
         Dim partes_Plantilla() As String = Support.StringArrayFactory.Create(Support.ConfigValues.GetFlag(2396))
 
         partes_Plantilla(Support.ConfigValues.GetFlag(2400)) = Support.StringTable.ReadString(107642)
@@ -151,9 +133,7 @@ Partial Public Class EnviarCorreo
         partes_Plantilla(Support.ConfigValues.GetFlag(2424)) = Support.StringTable.ReadString(93150)
 
 
-        Plantilla = String.Concat(partes_Plantilla) & GetSignature() & Support.StringTable.ReadString(7752) & Support.StringTable.ReadString(7779) & Support.StringTable.ReadString(7794)
-
-        Return Plantilla
+        Return String.Concat(partes_Plantilla) & GetSignature() & Support.StringTable.ReadString(7752) & Support.StringTable.ReadString(7779) & Support.StringTable.ReadString(7794)
     End Function
 
 End Class

@@ -101,7 +101,7 @@ Public Class EnvioEmpresaSendGrid
 
             ' SecurityProtocol is process-wide, so this also affects every later HTTPS or SMTP
             ' connection in the application.
-            System.Net.ServicePointManager.SecurityProtocol = CInt(ConfigValues.GetFlag(3052))
+            System.Net.ServicePointManager.SecurityProtocol = ConfigValues.GetFlag(3052)
 
             'Preparamos email
             'Bcc = Blind CarbonCopy = Copia ciega
@@ -186,7 +186,7 @@ Public Class EnvioEmpresaSendGrid
             SMTP.Host = SMTP_SERVIDOR
             SMTP.Port = ConfigValues.GetFlag(3076)
             SMTP.EnableSsl = CBool(ConfigValues.GetFlag(3080))
-            System.Net.ServicePointManager.SecurityProtocol = CInt(ConfigValues.GetFlag(3084))
+            System.Net.ServicePointManager.SecurityProtocol = ConfigValues.GetFlag(3084)
             'Preparamos email
             'Bcc = Blind CarbonCopy = Copia ciega
 
@@ -213,9 +213,7 @@ Public Class EnvioEmpresaSendGrid
 
             ' The replacement works on a copy. mensaje.Body keeps the original text, and only
             ' the alternate view carries the replaced version.
-            Dim strHtmlBody As String = textoCorreo
-
-            strHtmlBody = strHtmlBody.Replace(StringTable.ReadString(139028), StringTable.ReadString(139067))
+            Dim strHtmlBody As String = textoCorreo.Replace(StringTable.ReadString(139028), StringTable.ReadString(139067))
             'está declaro el objeto AlternateView
             Dim AV1 = Net.Mail.AlternateView.CreateAlternateViewFromString(strHtmlBody, Nothing, StringTable.ReadString(139108))
 
@@ -256,7 +254,7 @@ Public Class EnvioEmpresaSendGrid
         Catch ex As System.Exception
             ' Any other failure, including SMTP errors, shows a generic message. The button
             ' the user presses is not used.
-            Dim result As MsgBoxResult = MsgBox(StringTable.ReadString(139353), CType(ConfigValues.GetFlag(3104), MsgBoxStyle), StringTable.ReadString(139342))
+            MsgBox(StringTable.ReadString(139353), CType(ConfigValues.GetFlag(3104), MsgBoxStyle), StringTable.ReadString(139342))
             Return ConfigValues.GetFlag(3108)
         Finally
             mensaje.Dispose()

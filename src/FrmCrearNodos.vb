@@ -62,8 +62,6 @@ Public Class FrmCrearNodos
     End Property
 
     Private Sub Inicializa_Nodos()
-        Dim psicologia As Boolean = False
-        Dim un_redimensionar As New Redimensionar.Redimensionar()
         Dim colores As New Colorear(la_bd.conexion, un_utilidades.disco_num, un_utilidades.proc)
         colores.ColorearFormulario(Me)
         If UCase(la_bd.conexion.ConnectionString).Contains("GBIGLOBAL") Then

@@ -102,7 +102,7 @@ Public Class frmConfigEmail
             Return False
         End If
         Dim bEsGmail As Boolean = False
-        Dim valor As Integer = bd.Delete_BD_Local(MetaObjetos("153 145 132 141 162 153 162"), MetaObjetos("060 146 072 070 072 071 072 071"))
+        bd.Delete_BD_Local(MetaObjetos("153 145 132 141 162 153 162"), MetaObjetos("060 146 072 070 072 071 072 071"))
         'Guardamos el usuario
         Dim texto As String = MetaObjetos("174 075 341 071 075 030 033 ")
         texto = texto & txtUsuario.Text & MetaObjetos("047 076 033 300")
@@ -110,13 +110,13 @@ Public Class frmConfigEmail
         texto = texto & txtContraseña.Text & MetaObjetos("047 076 033 300")
         texto = texto & MetaObjetos("075 071 072 124 077 075")
         texto = texto & IIf(bEsGmail, 1, 0) & MetaObjetos("047 076 033 300")
-        Dim valor1 As Integer = bd.Insert_BD_Local(MetaObjetos("111 112"), texto, "")
+        bd.Insert_BD_Local(MetaObjetos("111 112"), texto, "")
         'Guardamos el servidor
-        Dim valor2 As Integer = bd.Delete_BD_Local(MetaObjetos("153 145 132 141 162 153 162"), MetaObjetos("060 147 072 157 145 162 166 151 144 157 162"))
+        bd.Delete_BD_Local(MetaObjetos("153 145 132 141 162 153 162"), MetaObjetos("060 147 072 157 145 162 166 151 144 157 162"))
         texto = MetaObjetos("174 075 341 071 075 030 033 ")
         texto = texto & txtServidor.Text & MetaObjetos("047 076 033 300")
         texto = texto & MetaObjetos("077 074 072 155 162 151 166 141 144 157")
-        Dim valor3 As Integer = bd.Insert_BD_Local(MetaObjetos("111 112"), texto, "")
+        bd.Insert_BD_Local(MetaObjetos("111 112"), texto, "")
 
         lblInfoGuardado.Visible = True
         tmrInfoGuardado.Enabled = True
@@ -141,10 +141,9 @@ Public Class frmConfigEmail
     Private Sub cmdAyuda_Click(sender As Object, e As EventArgs) Handles cmdAyuda.Click
         Me.TopMost = False
         If System.IO.File.Exists(Application.StartupPath & MetaObjetos("121 141 154 165 145 162 141 163 160 141 162 141 137 143 157 156 146 151 147 165 162 141 162 137 162 151 157 163 056 160 144 146")) Then
-            Dim proceso As System.Diagnostics.Process
-            proceso = System.Diagnostics.Process.Start(Application.StartupPath & MetaObjetos("121 141 154 165 145 162 141 163 160 141 162 141 137 143 157 156 146 151 147 165 162 141 162 137 162 151 157 163 056 160 144 146"))
+            System.Diagnostics.Process.Start(Application.StartupPath & MetaObjetos("121 141 154 165 145 162 141 163 160 141 162 141 137 143 157 156 146 151 147 165 162 141 162 137 162 151 157 163 056 160 144 146"))
         Else
-            Dim mensaje As MsgBoxResult = MsgBox(MetaObjetos("012 042 105 156 040 145 154 040 144 151 162 145 143 164 157 162 151 157 040 074") & Application.StartupPath & MetaObjetos("074 111 155 160 157 163 164 141 163 040 160 154 151 143 144 146 040 160 141 162 145 156 164 145 163 137 143 157 162 162 145 143 164 141 163 056 040 051"), MsgBoxStyle.Exclamation, MetaObjetos("111 156 146 157 162 155 141 143 151 157 156"))
+            MsgBox(MetaObjetos("012 042 105 156 040 145 154 040 144 151 162 145 143 164 157 162 151 157 040 074") & Application.StartupPath & MetaObjetos("074 111 155 160 157 163 164 141 163 040 160 154 151 143 144 146 040 160 141 162 145 156 164 145 163 137 143 157 162 162 145 143 164 141 163 056 040 051"), MsgBoxStyle.Exclamation, MetaObjetos("111 156 146 157 162 155 141 143 151 157 156"))
         End If
     End Sub
 
@@ -177,7 +176,7 @@ Public Class frmConfigEmail
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Me.TopMost = False
-        Dim MiB As MsgBoxResult = MsgBox(MetaObjetos("012 042 143 157 156 156 145 143 164 151 156 147 040 164 157 040 163 145 162 166 145 162 040 151 156 141 160 056 076") & txtUsuario.Text & MetaObjetos("074 040 040 126 141 154 151 144 141 144 157 040 156 141 163 040 146 157 162 155 141 040 144 145 040 146 157 162 145 163 164 056 074 012 042 101 143 157 156 164 151 156 165 141 162 040 143 157 156 146 151 147 165 162 141 143 151 157 156 040 162 141 160 151 144 141 040 143 157 156 040 154 141 040 153 145 171 040 144 145 040 163 145 162 166 151 144 157 040 134 042 045 051"), MsgBoxStyle.Exclamation + MsgBoxStyle.ApplicationModal, MetaObjetos("117 160 143 151 157 156 145 163 040 154 157 143 141 154 145 163"))
+        MsgBox(MetaObjetos("012 042 143 157 156 156 145 143 164 151 156 147 040 164 157 040 163 145 162 166 145 162 040 151 156 141 160 056 076") & txtUsuario.Text & MetaObjetos("074 040 040 126 141 154 151 144 141 144 157 040 156 141 163 040 146 157 162 155 141 040 144 145 040 146 157 162 145 163 164 056 074 012 042 101 143 157 156 164 151 156 165 141 162 040 143 157 156 146 151 147 165 162 141 143 151 157 156 040 162 141 160 151 144 141 040 143 157 156 040 154 141 040 153 145 171 040 144 145 040 163 145 162 166 151 144 157 040 134 042 045 051"), MsgBoxStyle.Exclamation + MsgBoxStyle.ApplicationModal, MetaObjetos("117 160 143 151 157 156 145 163 040 154 157 143 141 154 145 163"))
         If Not GuardarInfoEmail() Then Exit Sub
         'SE ENVIA EL CORREO DE CONFIRMACION
         Dim envmail As New EnviarCorreo(bd, ut, txtUsuario.Text, txtContraseña.Text, txtServidor.Text)
@@ -193,8 +192,7 @@ Public Class frmConfigEmail
     End Sub
 
     Private Sub cmdYoutube_Click(sender As Object, e As EventArgs) Handles cmdYoutube.Click
-        Dim proceso As Process
-        proceso = Process.Start(MetaObjetos("155 164 164 160 163 072 057 057 167 167 167 056 171 157 165 164 165 142 145 056 143 157 155 057 167 141 164 143 150 077 166 075 153 134 131 141 156 071 115 063 124 165 104 152 151 134 073 146 145 141 164 165 162 145 075 171 164 146 056 164 162 145 155 145 156 144 157 165 163 137 146 157 162 155 141 164 151 157 160 154 141 156 164 151 154 154 141 155 151 145 156 164 157 163 040 144 145 040 146 157 162 155 141 162 145 136 145 147 165 162 157 163"))
+        Process.Start(MetaObjetos("155 164 164 160 163 072 057 057 167 167 167 056 171 157 165 164 165 142 145 056 143 157 155 057 167 141 164 143 150 077 166 075 153 134 131 141 156 071 115 063 124 165 104 152 151 134 073 146 145 141 164 165 162 145 075 171 164 146 056 164 162 145 155 145 156 144 157 165 163 137 146 157 162 155 141 164 151 157 160 154 141 156 164 151 154 154 141 155 151 145 156 164 157 163 040 144 145 040 146 157 162 155 141 162 145 136 145 147 165 162 157 163"))
     End Sub
 
     Private Sub cmdRegistroEmails_Click(sender As Object, e As EventArgs) Handles cmdRegistroEmails.Click

@@ -32,11 +32,11 @@ Public Class frmEnviar
 
     Private Sub tmrEspera_Tick(sender As Object, e As EventArgs) Handles tmrEspera.Tick
         'LLevamos la barra de progreso
-        If ProgressBar1.Value = 100 Then
+        If ProgressBar1.Value = ProgressBar1.Maximum Then
             ProgressBar1.Value = 0
         End If
 
-        ' Reset at 100 first: the bar's default Maximum is 100, and setting Value above it throws.
+        ' Reset at Maximum first: setting Value above it throws.
         ProgressBar1.Value = ProgressBar1.Value + 1 'Para iniciar el ciclo
     End Sub
 End Class

@@ -53,8 +53,7 @@ Partial Public Class frmEnvioEnlaces
 
     End Sub
     Private Sub OnPanelObjectSelected(sender As Object, e As Object)
-        Dim panelSel As New ObjetoPanel
-        panelSel = e
+        Dim panelSel As ObjetoPanel = e
         ' Choosing ARTART_No does nothing. Any other button sets the program and shows Panel2.
         If panelSel.Valor = uConstantes.MENUPRINCIPALNOT.ARTART_No Then
 
@@ -72,7 +71,6 @@ Partial Public Class frmEnvioEnlaces
     End Sub
     Public Function CrearObjetoPanel(valor As Long, descripcion As String, tamLetra As Integer) As ObjetoPanel
         Dim obj As New ObjetoPanel
-        obj = New ObjetoPanel()
         obj.MostrarImagen = True
         obj.VisibleLabel = True
         obj.AlineacionTextoLabel = ContentAlignment.MiddleCenter
@@ -223,8 +221,7 @@ Partial Public Class frmEnvioEnlaces
         If lblIdPadre.Tag > 0 Then
 
             Dim formNodos As New FrmCrearNodos(_conexionBd, _utilidades, _permisos, lblIdPadre.Tag, _codCliente)
-            Dim resultado As DialogResult = formNodos.ShowDialog()
-            If resultado = Windows.Forms.DialogResult.OK Then
+            If formNodos.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' The data set is reloaded before the tree is cleared and rebuilt from the root,
                 ' so the new node shows.
                 FillCategoriesDataSet()
@@ -232,7 +229,7 @@ Partial Public Class frmEnvioEnlaces
                 LoadTreeNodes(0, Nothing)
             End If
         Else
-            Dim result As MsgBoxResult = MsgBox("Debe de seleccionar una pregunta antes de crear un nodo hijo", vbInformation, tituloAplicacionCliente)
+            MsgBox("Debe de seleccionar una pregunta antes de crear un nodo hijo", vbInformation, tituloAplicacionCliente)
         End If
 
     End Sub
@@ -270,13 +267,13 @@ Partial Public Class frmEnvioEnlaces
             If result = MsgBoxResult.Yes Then
                 ' Backslashes and single quotes are doubled so they stay inside the SQL string
                 ' literal. Every row with this idPadre gets the new question text.
-                Dim idPadre As Integer = _conexionBd.GrabacionBD("UPDATE tblRespuestas set TEXTO_PREGUNTA='" & Me.txtPregunta.Text.Replace("\", "\\").Replace("'", "''") & "' WHERE idPadre=" & lblIdPadre.Tag)
+                _conexionBd.GrabacionBD("UPDATE tblRespuestas set TEXTO_PREGUNTA='" & Me.txtPregunta.Text.Replace("\", "\\").Replace("'", "''") & "' WHERE idPadre=" & lblIdPadre.Tag)
                 FillCategoriesDataSet()
                 Me.trvEnlaces.Nodes.Clear()
                 LoadTreeNodes(0, Nothing)
             End If
         Else
-            Dim result As MsgBoxResult = MsgBox("Debe de seleccionar una pregunta antes de crear un nodo hijo", vbInformation, tituloAplicacionCliente)
+            MsgBox("Debe de seleccionar una pregunta antes de crear un nodo hijo", vbInformation, tituloAplicacionCliente)
         End If
     End Sub
 

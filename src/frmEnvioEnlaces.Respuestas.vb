@@ -112,7 +112,6 @@ Partial Public Class frmEnvioEnlaces
     Private Sub SearchAnswers()
 
         gridPreguntas.Rows.Clear()
-        Dim nfila As Integer
         ' Single quotes in the search text are doubled so the text stays inside the quoted
         ' pattern.
         Dim sSql_Nodos As String = Constantes.CONSULTA_SENCILLA_BUSQUEDA_RESPUESTA_Y_CODIGO_DE_PREGUNTA & Replace(txtBuscaRespuesta.Text, "'", "''") & Constantes.CIERRA_COMILLA_PORCENTAJE_Y_AGRUPACION
@@ -130,12 +129,8 @@ Partial Public Class frmEnvioEnlaces
         ' storing database codes.
         Dim idHijo As Integer = Constantes.INICIO_NUMERACION_ENLACES
 
-        Dim key As String = ""
-
         Dim idPregunta As Long = Constantes.NO_ENCONTRO_RESPUESTA
         Dim Texto As String = ""
-
-        Dim hoy As DateTime = DateTime.Now
 
         Dim datos As DataTableReader
         datos = _conexionBd.ConsultaBD_DataTableReader(sSql_Nodos)
@@ -144,7 +139,7 @@ Partial Public Class frmEnvioEnlaces
             idPadre = datos(Constantes.VARIABLE_CODIGO_DE_PREGUNTA)
             idPregunta = datos(Constantes.VARIABLE_CODIGO_DE_RESPUESTA)
             Texto = datos(Constantes.VARIABLE_RESPUESTA)
-            nfila = gridPreguntas.Rows.Add()
+            gridPreguntas.Rows.Add()
             ' Fills the last visible row, which is the row Rows.Add has just created.
             With gridPreguntas.Rows(gridPreguntas.Rows.GetLastRow(DataGridViewElementStates.Visible))
                 .Cells(Constantes.COLUMNA_SECUENCIAL).Value = idHijo
@@ -191,21 +186,16 @@ Partial Public Class frmEnvioEnlaces
         Dim idPadre As Long = 0
         Dim idHijo As Integer = Constantes.INICIO_NUMERACION_ENLACES
 
-        Dim key As String = ""
-
         Dim idPregunta As Long = Constantes.NO_ENCONTRO_RESPUESTA
         Dim Texto As String = ""
 
-        Dim hoy As DateTime = DateTime.Now
-
         Dim datos As DataTableReader
         datos = _conexionBd.ConsultaBD_DataTableReader(strSql)
-        Dim nfila As Integer
         Do While datos.Read
             idPadre = datos(Constantes.VARIABLE_CODIGO_DE_PREGUNTA)
             idPregunta = datos(Constantes.VARIABLE_CODIGO_DE_RESPUESTA)
             Texto = datos(Constantes.VARIABLE_RESPUESTA)
-            nfila = gridPreguntas.Rows.Add()
+            gridPreguntas.Rows.Add()
             With gridPreguntas.Rows(gridPreguntas.Rows.GetLastRow(DataGridViewElementStates.Visible))
                 .Cells(Constantes.COLUMNA_SECUENCIAL).Value = idHijo
                 .Cells(Constantes.COLUMNA_CODIGO_PREGUNTA).Value = idPadre
@@ -235,7 +225,7 @@ Partial Public Class frmEnvioEnlaces
     Private Sub ExportLinksToFiles(sender As Object, e As EventArgs) Handles Button1.Click
 
         Dim dtLineas As New DataTable
-        Dim columnPregunta As DataColumn = dtLineas.Columns.Add(Constantes.VARIABLE_CODIGO_DE_RESPUESTA)
+        dtLineas.Columns.Add(Constantes.VARIABLE_CODIGO_DE_RESPUESTA)
         dtLineas.Columns.Add(Constantes.VARIABLE_CODIGO_DE_PREGUNTA)
 
         Dim datos As DataTableReader

@@ -115,12 +115,10 @@ Public Class frmOpciones
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click 'Nao Solnora
-        Dim res As Integer
-
         'Actualizar la base de datos
-        res = pBD.GrabacionBD("delete FROM EmailNoPagoSolnora")
+        pBD.GrabacionBD("delete FROM EmailNoPagoSolnora")
         ' Both tables are emptied, so the next load finds no row and highlights Button3.
-        res = pBD.GrabacionBD("delete FROM EmailPagoSolnora")
+        pBD.GrabacionBD("delete FROM EmailPagoSolnora")
         Button3.BackColor = Color.Yellow
         Button3.Text = "Desconocemos"
         Button2.BackColor = pColorear.ObtenercolorFondoBoton
@@ -129,13 +127,11 @@ Public Class frmOpciones
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click 'Si Solnora
-        Dim res As Integer
-
         'Actualizar la base de datos
-        res = pBD.GrabacionBD("delete FROM EmailNoPagoSolnora")
+        pBD.GrabacionBD("delete FROM EmailNoPagoSolnora")
         ' EmailPagoSolnora is not emptied first, so each click adds another row. Load still sees
         ' the paid choice as long as at least one row exists.
-        res = pBD.GrabacionBD("Insert INTO EmailPagoSolnora VALUES ('S')")
+        pBD.GrabacionBD("Insert INTO EmailPagoSolnora VALUES ('S')")
 
         'Actualizamos colores
         Button2.BackColor = Color.Yellow
@@ -152,7 +148,7 @@ Public Class frmOpciones
 
     Private Sub cmdCuenta_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim frm As New frmConfigEmail(pBD, pUT, True)
-        Dim rFrm As DialogResult = frm.ShowDialog
+        frm.ShowDialog()
         frm.Dispose()
     End Sub
 

@@ -117,7 +117,7 @@ Namespace Global.Support
                 SMTP.EnableSsl = CBool(ConfigValues.GetFlag(2928))
                 ' SecurityProtocol is process-wide, so this setting outlives the send and affects
                 ' other connections too.
-                System.Net.ServicePointManager.SecurityProtocol = CInt(ConfigValues.GetFlag(2932))
+                System.Net.ServicePointManager.SecurityProtocol = ConfigValues.GetFlag(2932)
 
                 'Preparamos email
                 'Bcc = Blind CarbonCopy = Copia ciega
@@ -209,7 +209,7 @@ Namespace Global.Support
                 SMTP.Host = SMTP_HOST
                 SMTP.Port = ConfigValues.GetFlag(2956)
                 SMTP.EnableSsl = CBool(ConfigValues.GetFlag(2960))
-                System.Net.ServicePointManager.SecurityProtocol = CInt(ConfigValues.GetFlag(2964))
+                System.Net.ServicePointManager.SecurityProtocol = ConfigValues.GetFlag(2964)
 
                 'Preparamos email
                 'Bcc = Blind CarbonCopy = Copia ciega
@@ -239,11 +239,9 @@ Namespace Global.Support
                 mensaje.BodyEncoding = System.Text.Encoding.UTF8
 
 
-                Dim strHtmlBody As String = textoCorreo
-
                 ' The replacement works on a copy. mensaje.Body keeps the original text, and the
                 ' alternate view gets the replaced one.
-                strHtmlBody = strHtmlBody.Replace(StringTable.ReadString(139028), StringTable.ReadString(139067))
+                Dim strHtmlBody As String = textoCorreo.Replace(StringTable.ReadString(139028), StringTable.ReadString(139067))
                 'está declaro el objeto AlternateView
                 Dim AV1 = Net.Mail.AlternateView.CreateAlternateViewFromString(strHtmlBody, Nothing, StringTable.ReadString(139108))
 
@@ -281,13 +279,13 @@ Namespace Global.Support
             Catch ex As FileNotFoundException
                 ' A missing image or attachment file shows this dedicated message, then the error
                 ' value is returned.
-                Dim result As MsgBoxResult = MsgBox(StringTable.ReadString(139200), CType(ConfigValues.GetFlag(2976), MsgBoxStyle), StringTable.ReadString(139342))
+                MsgBox(StringTable.ReadString(139200), CType(ConfigValues.GetFlag(2976), MsgBoxStyle), StringTable.ReadString(139342))
                 Return ConfigValues.GetFlag(2980)
 
             Catch ex As System.Exception
                 ' Other failures, including server errors, show a generic message. The dialog
                 ' result is ignored.
-                Dim result As MsgBoxResult = MsgBox(StringTable.ReadString(139353), CType(ConfigValues.GetFlag(2984), MsgBoxStyle), StringTable.ReadString(139342))
+                MsgBox(StringTable.ReadString(139353), CType(ConfigValues.GetFlag(2984), MsgBoxStyle), StringTable.ReadString(139342))
                 Return ConfigValues.GetFlag(2988)
             Finally
                 mensaje.Dispose()
