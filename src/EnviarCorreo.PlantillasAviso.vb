@@ -12,7 +12,7 @@ Partial Public Class EnviarCorreo
         ' indices in the config values, not from the order of the lines below. Every index must
         ' fall inside this array's size. Any slot left unset stays Nothing, and Concat treats it
         ' as empty.
-        Dim aTrozos() As String = Support.StringArrayFactory.CreateArray(Support.ConfigValues.GetFlag(2764))
+        Dim aTrozos() As String = Support.StringArrayFactory.Create(Support.ConfigValues.GetFlag(2764))
 
         aTrozos(Support.ConfigValues.GetFlag(2768)) = Support.StringTable.GetText(126087)
         aTrozos(Support.ConfigValues.GetFlag(2772)) = nombreCliente
@@ -35,7 +35,7 @@ Partial Public Class EnviarCorreo
     End Function
 
     Private Function BuildTemporaryLicenceRegistrationMessage(ByVal nombreCliente As String, ByVal numRegistro As String, ByVal nombrePrograma As String, ByVal webEmpresa As String) As String
-        Dim aTrozos() As String = Support.StringArrayFactory.CreateArray(Support.ConfigValues.GetFlag(2820))
+        Dim aTrozos() As String = Support.StringArrayFactory.Create(Support.ConfigValues.GetFlag(2820))
 
         aTrozos(Support.ConfigValues.GetFlag(2824)) = Support.StringTable.GetText(126087)
         aTrozos(Support.ConfigValues.GetFlag(2828)) = nombreCliente
@@ -53,7 +53,7 @@ Partial Public Class EnviarCorreo
         ' configured limit.
         If programa.Length > Support.ConfigValues.GetFlag(2852) Then programa = Support.StringTable.GetText(135489) & programa
 
-        Dim aTrozos() As String = Support.StringArrayFactory.CreateArray(Support.ConfigValues.GetFlag(2856))
+        Dim aTrozos() As String = Support.StringArrayFactory.Create(Support.ConfigValues.GetFlag(2856))
 
         aTrozos(Support.ConfigValues.GetFlag(2860)) = Support.StringTable.GetText(135530)
         aTrozos(Support.ConfigValues.GetFlag(2864)) = programa

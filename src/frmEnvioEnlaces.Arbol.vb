@@ -24,7 +24,7 @@ Partial Public Class frmEnvioEnlaces
         FillAnswerGrid()
         FillCategoriesDataSet()
         'ponemos la primera categoria como defecto
-        LoadTreeNodes(Support.ConfigValues.GetFlag(7244), Support.TreeNodeHolder.Node)
+        LoadTreeNodes(Support.ConfigValues.GetFlag(7244), Nothing)
         ' The email address is loaded only for a customer code above the configured value.
         If _codCliente > Support.ConfigValues.GetFlag(7248) Then
             LoadClientEmail()
@@ -51,9 +51,8 @@ Partial Public Class frmEnvioEnlaces
             Dim vCodPadre As Integer = Integer.Parse(fila(Support.StringTable.ReadString(149120)).ToString)
 
             nodo.Tag = New Categoria(vCodigo, vCodPadre, fila(Support.StringTable.ReadString(149160)).ToString.Trim, Integer.Parse(fila(Support.StringTable.ReadString(146938)).ToString()), Integer.Parse(fila(Support.StringTable.ReadString(149206)).ToString()))
-            ' A reference comparison with the holder node marks the top level, and those nodes go
-            ' straight into the tree view.
-            If vNodoPadre Is Support.TreeNodeHolder.Node Then
+            ' No parent node marks the top level, and those nodes go straight into the tree view.
+            If vNodoPadre Is Nothing Then
                 'esta seria la primera categoria del arbol
                 trvEnlaces.Nodes.Add(nodo)
             Else

@@ -72,7 +72,7 @@ Public Class EnlacesTests
                 Dim teclas As New List(Of Char)
                 v.Con("frmImportePresupuesto", Sub(f)
                                                    Dim caja = Ventanas.Control(Of TextBox)(f, "txtImporte")
-                                                   teclas.AddRange({Teclear(caja, "a"c), Teclear(caja, "7"c), Teclear(caja, ChrW(8))})
+                                                   teclas.AddRange({Teclear(caja, "a"c), Teclear(caja, "7"c), Teclear(caja, ControlChars.Back)})
                                                    caja.Text = "12"
                                                    teclas.Add(Teclear(caja, separador))
                                                    caja.Text = "12" & separador & "5"
@@ -80,7 +80,7 @@ Public Class EnlacesTests
                                                    Ventanas.Control(Of Button)(f, "cmdAceptar").PerformClick()
                                                End Sub)
                 Assert.Equal(DialogResult.OK, presupuesto.ShowDialog())
-                Assert.Equal({ChrW(0), "7"c, ChrW(8), separador, ChrW(0)}, teclas)
+                Assert.Equal({ControlChars.NullChar, "7"c, ControlChars.Back, separador, ControlChars.NullChar}, teclas)
                 Assert.Equal(12.5, presupuesto.importe)
                 v.Con("frmImportePresupuesto", Sub(f)
                                                    Ventanas.Control(Of TextBox)(f, "txtImporte").Text = separador

@@ -5,15 +5,6 @@ Namespace Global.Support
         Friend Function Create(n As Integer) As String()
             Return New String(n) {}
         End Function
-
-        Friend Function CreateArray(n As Integer) As String()
-            Return Create(n)
-        End Function
-    End Module
-
-    Friend Module TreeNodeHolder
-        ''' <summary>Stays Nothing: LoadTreeNodes compares with it to find the top level.</summary>
-        Friend ReadOnly Node As TreeNode = Nothing
     End Module
 
 End Namespace
