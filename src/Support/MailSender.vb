@@ -12,7 +12,7 @@ Namespace Global.Support
     ''' </summary>
     Friend Class MailSender
         ''' <summary>
-        ''' Nombre del protocolo
+        ''' Nombre de usuario con acceso al servidor
         ''' </summary>
         Dim SMTP_NAME As String
         ''' <summary>
