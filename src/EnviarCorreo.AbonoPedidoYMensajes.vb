@@ -102,8 +102,8 @@ Partial Public Class EnviarCorreo
                     ''Asunto, mensaje, destinatario y lista de archivos
                     _message = New Support.MailSender(_senderName, _smtpUser, _smtpPassword, _smtpHost, asunto, cuerpo, destinatario,
                                                                       listaAdjuntos, _enableSsl)
-                    ' Same flow as EnviarAbono, but with the order subject, the contact summary
-                    ' body and the order send routine.
+                    ' Same flow as EnviarAbono, but with the order subject, the order body and the
+                    ' order send routine.
                     _sendThread = New Threading.Thread(AddressOf _message.enviarCorreoPedidoAviso)
                     _sendThread.Start()
                     ToggleWaitForm(True)

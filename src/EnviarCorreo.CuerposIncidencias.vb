@@ -85,7 +85,7 @@ Partial Public Class EnviarCorreo
         ' Must run before BccAddress is built, because that step reads Footnote and Closing.
         ApplyProgramTexts(codPrograma)
         ' Overwrites the shared BccAddress field on every call, so the field always holds the text
-        ' from the most recent payload.
+        ' from the most recent message.
         BccAddress = StringTable.ReadString(83143) & nombrePrograma &
                      StringTable.ReadString(83317) & nombreCliente &
                      StringTable.ReadString(83334) & Footnote &

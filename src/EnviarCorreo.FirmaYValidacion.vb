@@ -42,7 +42,7 @@ Partial Public Class EnviarCorreo
     End Function
 
     Private Function BuildRegistrationFileMessage(ByVal nomCliente As String, ByVal nomPrograma As String, ByVal webEmpresa As String) As String
-        ' This body ends with the same signature and closing texts as the employee notice.
+        ' This body ends with the same signature and closing texts as the user manual message.
         Return StringTable.GetText(126087) & nomCliente & StringTable.GetText(126957) & nomPrograma & StringTable.GetText(127199) & nomPrograma & StringTable.GetText(127365) & LookupDisplayName(nomPrograma) & StringTable.GetText(128267) & webEmpresa & StringTable.GetText(93150) & GetSignature() & StringTable.GetText(7752) & StringTable.GetText(7779) & StringTable.GetText(7794)
     End Function
 
