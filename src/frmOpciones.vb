@@ -148,7 +148,10 @@ Public Class frmOpciones
 
     Private Sub cmdCuenta_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim frm As New frmConfigEmail(pBD, pUT, True)
-        frm.ShowDialog()
+        If frm.ShowDialog() = DialogResult.OK And segundoPlano Then
+            Me.DialogResult = Windows.Forms.DialogResult.OK
+            Me.Close()
+        End If
         frm.Dispose()
     End Sub
 
